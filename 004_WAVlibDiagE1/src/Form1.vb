@@ -61,7 +61,7 @@ Public Class Form1
         If sModelo = "VB6060PCI" Or sModelo = "VB6060PCIe" Then
             cbSpan.Items.Add("2")
         End If
-        ' Selecting span 1 raises cbSpan's TextChanged, which sets nSpanCorrente and repaints the
+        ' Selecting span 1 raises cbSpan's SelectedIndexChanged, which sets nSpanCorrente and repaints the
         ' alarms. A card change therefore always returns to span 1.
         cbSpan.SelectedIndex = 0
 
@@ -230,7 +230,7 @@ Public Class Form1
 
             Next
 
-            ' Selecting index 0 raises cbPlaca's TextChanged, which sets nPlacaCorrente to 1 and
+            ' Selecting index 0 raises cbPlaca's SelectedIndexChanged, which sets nPlacaCorrente to 1 and
             ' fills cbSpan. The memCardInfo line after the GetCardInfo loop relies on that value.
             ' cbPlaca holds one entry per card, so index 0 exists only when at least one card was
             ' found.
@@ -970,7 +970,7 @@ Public Class Form1
     ''' <summary>
     ''' SelectedIndex is 0-based and spans are 1-based, so the first entry means span 1.
     ''' </summary>
-    Private Sub cbSpan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.TextChanged
+    Private Sub cbSpan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
 
         'Atualiza o número de SPAM
         nSpanCorrente = cbSpan.SelectedIndex + 1
@@ -984,7 +984,7 @@ Public Class Form1
     ''' AtualizaAlarme runs before AtualizaSpans, so this first repaint uses the previous span. The
     ''' span reset inside AtualizaSpans repaints again for span 1.
     ''' </summary>
-    Private Sub cbPlaca_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.TextChanged
+    Private Sub cbPlaca_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
 
         'Atualiza o número da placa
         nPlacaCorrente = cbPlaca.SelectedIndex + 1

@@ -933,7 +933,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub cbSpan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSpan.TextChanged
+    Private Sub cbSpan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
         nSpanCorrente = cbSpan.SelectedIndex + 1
 
         AtualizaAlarme()
@@ -943,7 +943,7 @@ Public Class Form1
     ''' AtualizaAlarme runs before AtualizaSpans. It therefore reads the alarm state using the span
     ''' number left over from the previous card.
     ''' </summary>
-    Private Sub cbPlaca_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPlaca.TextChanged
+    Private Sub cbPlaca_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
         nPlacaCorrente = cbPlaca.SelectedIndex + 1
 
         'Atualiza as informacoes de alarmes

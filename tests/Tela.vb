@@ -1,0 +1,95 @@
+' Ajudante dos testes: as telas rodam numa thread de interface só delas, com o laço de mensagens
+' ligado, como no programa; os testes mandam o trabalho para essa thread e esperam pelos eventos
+' que o substituto da placa põe na fila do controle. A instância padrão de um Form1 é por thread,
+' por isso ela só é lida e trocada aqui dentro.
+Public Module Tela
+    Private ReadOnly pronto As New ManualResetEventSlim()
+    Private mensageiro As Form
+
+    Private Sub Inicia()
+        SyncLock pronto
+            If mensageiro IsNot Nothing Then Return
+            ' O substituto da placa escreve cada chamada na saída padrão; nos testes, ela se cala.
+            Console.SetOut(IO.TextWriter.Null)
+            Dim laco As New Thread(Sub()
+                                       mensageiro = New Form()
+                                       mensageiro.CreateControl()
+                                       Dim h As IntPtr = mensageiro.Handle
+                                       pronto.Set()
+                                       Application.Run()
+                                   End Sub)
+            laco.IsBackground = True
+            laco.SetApartmentState(ApartmentState.STA)
+            laco.Start()
+            pronto.Wait()
+        End SyncLock
+    End Sub
+
+    Public Function NaTela(Of T)(ByVal trabalho As Func(Of T)) As T
+        Inicia()
+        Return CType(mensageiro.Invoke(trabalho), T)
+    End Function
+
+    Public Sub NaTela(ByVal trabalho As Action)
+        Inicia()
+        mensageiro.Invoke(trabalho)
+    End Sub
+
+    ''' <summary>
+    ''' Clica sem esperar o fim do clique: para os botões que abrem uma caixa de mensagem modal.
+    ''' </summary>
+    Public Sub ClicaSemEsperar(ByVal botao As Button)
+        Inicia()
+        mensageiro.BeginInvoke(New Action(AddressOf botao.PerformClick))
+    End Sub
+
+    Public Function Espera(ByVal condicao As Func(Of Boolean), Optional ByVal nMs As Integer = 5000) As Boolean
+        Dim relogio As Stopwatch = Stopwatch.StartNew()
+        Do
+            If NaTela(condicao) Then Return True
+            Thread.Sleep(20)
+        Loop While relogio.ElapsedMilliseconds < nMs
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Espera a caixa de mensagem modal, responde e devolve o título dela (Nothing se não abriu).
+    ''' </summary>
+    Public Function RespondeCaixa(Optional ByVal resposta As DialogResult = DialogResult.OK, Optional ByVal nMs As Integer = 5000) As String
+        Dim sTitulo As String = Nothing
+        Espera(Function()
+                   For Each caixa As Form In Application.OpenForms
+                       If caixa.Modal Then
+                           sTitulo = caixa.Text
+                           caixa.DialogResult = resposta
+                           Return True
+                       End If
+                   Next
+                   Return False
+               End Function, nMs)
+        Return sTitulo
+    End Function
+
+    ''' <summary>
+    ''' Define as placas do substituto para a próxima tela aberta.
+    ''' </summary>
+    Public Sub Placas(ByVal sLayout As String)
+        Environment.SetEnvironmentVariable("VLIB_PLACAS", sLayout)
+    End Sub
+
+    Public Function Itens(ByVal combo As ComboBox) As String()
+        Return combo.Items.Cast(Of String)().ToArray()
+    End Function
+
+    ''' <summary>
+    ''' Lê um membro de um objeto pelo nome, seja qual for o acesso: os controles Friend WithEvents
+    ''' dos Form1, os campos Public. O resultado é Object, e o que vem depois dele é resolvido em
+    ''' tempo de execução (Option Strict Off).
+    ''' </summary>
+    Public Function Membro(ByVal alvo As Object, ByVal sNome As String) As Object
+        Const acesso As BindingFlags = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim propriedade As PropertyInfo = alvo.GetType().GetProperty(sNome, acesso)
+        If propriedade IsNot Nothing Then Return propriedade.GetValue(alvo)
+        Return alvo.GetType().GetField(sNome, acesso).GetValue(alvo)
+    End Function
+End Module
