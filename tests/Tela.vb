@@ -53,21 +53,46 @@ Public Module Tela
     End Function
 
     ''' <summary>
-    ''' Espera a caixa de mensagem modal, responde e devolve o título dela (Nothing se não abriu).
+    ''' Espera a janela modal (caixa de mensagem ou diálogo), responde e devolve o texto dela: a
+    ''' mensagem de uma caixa do Mono, o título de outra janela; Nothing se nenhuma abriu.
     ''' </summary>
     Public Function RespondeCaixa(Optional ByVal resposta As DialogResult = DialogResult.OK, Optional ByVal nMs As Integer = 5000) As String
-        Dim sTitulo As String = Nothing
+        Dim sTexto As String = Nothing
         Espera(Function()
                    For Each caixa As Form In Application.OpenForms
                        If caixa.Modal Then
-                           sTitulo = caixa.Text
-                           caixa.DialogResult = resposta
+                           Dim mensagem As FieldInfo = caixa.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                           sTexto = If(mensagem Is Nothing, caixa.Text, CStr(mensagem.GetValue(caixa)))
+                           ' O diálogo de arquivo do Mono só aceita pelo seu botão de abrir.
+                           If resposta = DialogResult.OK AndAlso caixa.AcceptButton IsNot Nothing Then
+                               caixa.AcceptButton.PerformClick()
+                           Else
+                               caixa.DialogResult = resposta
+                           End If
                            Return True
                        End If
                    Next
                    Return False
                End Function, nMs)
-        Return sTitulo
+        Return sTexto
+    End Function
+
+    ''' <summary>
+    ''' Chama um tratador protegido de um controle (OnKeyPress, OnMouseMove...), como o Windows
+    ''' faria com a tecla ou o mouse.
+    ''' </summary>
+    Public Sub Aciona(ByVal controle As Control, ByVal sMetodo As String, ByVal e As EventArgs)
+        GetType(Control).GetMethod(sMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {e})
+    End Sub
+
+    ''' <summary>
+    ''' Sob o xunit a pasta base do domínio vem sem a barra final, e os programas juntam a ela o nome
+    ''' do arquivo (BaseDirectory + "Project1.exe"); põe uma cópia do arquivo nesse caminho.
+    ''' </summary>
+    Public Function NaPastaDoPrograma(ByVal sNome As String) As String
+        Dim sBase As String = AppDomain.CurrentDomain.BaseDirectory
+        If Not IO.File.Exists(sBase & sNome) Then IO.File.Copy(IO.Path.Combine(sBase, sNome), sBase & sNome)
+        Return sBase & sNome
     End Function
 
     ''' <summary>

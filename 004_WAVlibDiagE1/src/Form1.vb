@@ -512,16 +512,18 @@ Public Class Form1
         Select Case e.alarmCode
             'Alarme de RSLIP
             Case 1
-                rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 1
-                If nPlacaCorrente = e.card And nSpanCorrente = e.e1Id Then
-                    lblRSLIP.ForeColor = Color.Red
+                If e.alarmData = 1 Then
+                    rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 1
+                    If nPlacaCorrente = e.card And nSpanCorrente = e.e1Id Then
+                        lblRSLIP.ForeColor = Color.Red
+                    End If
                 Else
                     rcStructAlarm(e.card, e.e1Id).ALARM_RSLIP_state = 0
                     If nPlacaCorrente = e.card And nSpanCorrente = e.e1Id Then
                         lblRSLIP.ForeColor = Color.Black
                     End If
                 End If
-            ' For the rest of the alarm types, alarmData 1 raises and any other value clears.
+            ' For every alarm type, alarmData 1 raises and any other value clears.
             Case 2
                 If e.alarmData = 1 Then
                     rcStructAlarm(e.card, e.e1Id).ALARM_RAIS_state = 1
@@ -663,7 +665,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtGrupoII_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txtGrupoII_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGroup2.KeyPress
         Dim nKeyNum As Int16 = Asc(e.KeyChar)
         nKeyNum = SoNumeros(nKeyNum)
         If nKeyNum = 0 Then

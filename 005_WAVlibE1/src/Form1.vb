@@ -1121,7 +1121,7 @@ Public Class Form1
         InicializaPlacas()
 
         'Atualiza os spans
-        AtualizaSpans()
+        If vlib.DriverEnabled Then AtualizaSpans()
 
         'Desabilita o timer
         tmrInicializacao.Enabled = False
