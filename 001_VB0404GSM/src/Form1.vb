@@ -727,8 +727,6 @@ Public Class Form1
 
         Ret = vlib.GSMListSMS(txtPorta.Text, 4) 'Lista Indices de SMS armazenados na placa
 
-        strList = Marshal.PtrToStringAnsi(pList)
-
         If (Ret <> 0) Then
             MostraRetorno(txtPorta.Text, Ret, "GSMListSMS")
         End If

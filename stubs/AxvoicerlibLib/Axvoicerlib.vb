@@ -753,7 +753,7 @@ Public Class Axvoicerlib
 #Region "GSM"
     ''' <summary>
     ''' Responde a uma chamada GSM e guarda o comando e a resposta que GSMGetLastCommand e
-    ''' GSMGetMessage escrevem.
+    ''' GSMGetMessage escrevem; aceita, ela fica em Ajuste como os ajustes.
     ''' </summary>
     Private Function RespondeGSM(ByVal sNome As String, ByVal nRet As Short, ByVal nPorta As Short, ByVal ParamArray args() As Object) As Short
         Dim todos As New List(Of Object)
@@ -763,7 +763,7 @@ Public Class Axvoicerlib
             P(nPorta).UltimoComando = sNome & "(" & String.Join(", ", todos) & ")"
             P(nPorta).UltimaResposta = If(nRet = VL_SUCESSO, "OK", "ERRO " & nRet)
         End If
-        Return Responde(sNome, nRet, todos.ToArray())
+        Return Ajusta(sNome, nRet, nPorta, args)
     End Function
 
     Private Function ProntaGSM(ByVal sNome As String, ByVal nPorta As Short, ByVal ParamArray args() As Object) As Short
