@@ -74,7 +74,7 @@ Public Class Tela001
         NaTela(Sub() tela.Close())
 
         Assert.False(vlib.DriverEnabled)
-        Assert.Matches("> - VoicerLib ok - Sucesso\s+<.+> - VoicerLib ok - Biblioteca já inicializada\s+<.+> - ShutdownVoicerLib - Sucesso", NaTela(Function() C("memLog").Text))
+        Assert.Matches("> - VoicerLib ok - Sucesso\s+<.+> - VoicerLib ok - Biblioteca já inicializada\s+<.+> - ShutdownVoicerLib - Sucesso", Log())
     End Sub
 
     <Fact>
@@ -323,6 +323,7 @@ Public Class Tela001
         Assert.Contains("Cria Thread GSM", IO.File.ReadAllText(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LeiaMe.txt")))
 
         ' O Mono não abre um .txt, nem com um xdg-open no PATH: Process.Start responde com um erro
+        ' (e aqui o BaseDirectory do xunit vem sem a barra final)
         Dim erro As Exception = Assert.ThrowsAny(Of Exception)(Sub() Clica("btnLeiaMe"))
         Assert.IsType(Of ComponentModel.Win32Exception)(erro.GetBaseException())
     End Sub
