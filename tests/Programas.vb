@@ -35,6 +35,7 @@ Public Class Programas
     End Function
 
     <Theory>
+    <InlineData("VB0404GSM.exe", "4004:4:4", "GetLibVersion(")>
     <InlineData("WAVlibDiagE1.exe", "17984:60:1;18944:30:1", "StartVoicerLib() = 0")>
     <InlineData("WAVlibE1.exe", "17984:60:1;18944:30:1", "StartVoicerLib() = 0")>
     Public Sub Programa_AbreOForm1PeloApplicationFramework(ByVal sExe As String, ByVal sPlacas As String, ByVal sLinha As String)

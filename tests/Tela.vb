@@ -11,6 +11,7 @@ Public Module Tela
             If mensageiro IsNot Nothing Then Return
             ' O substituto da placa escreve cada chamada na saída padrão; nos testes, ela se cala.
             Console.SetOut(IO.TextWriter.Null)
+            AcertaPastaBase()
             Dim laco As New Thread(Sub()
                                        mensageiro = New Form()
                                        mensageiro.CreateControl()
@@ -23,6 +24,18 @@ Public Module Tela
             laco.Start()
             pronto.Wait()
         End SyncLock
+    End Sub
+
+    ''' <summary>
+    ''' No Mono, a pasta base do domínio que o xunit cria para os testes vem sem a barra final, e os
+    ''' programas juntam nomes de arquivo direto a ela (teste.wav, LeiaMe.txt, Project1.exe); aqui
+    ''' ela ganha a barra, como no programa.
+    ''' </summary>
+    Private Sub AcertaPastaBase()
+        Dim sBase As String = AppDomain.CurrentDomain.BaseDirectory
+        If sBase.EndsWith(IO.Path.DirectorySeparatorChar) Then Return
+        Dim setup As AppDomainSetup = CType(GetType(AppDomain).GetProperty("SetupInformationNoCopy", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(AppDomain.CurrentDomain), AppDomainSetup)
+        setup.ApplicationBase = sBase & IO.Path.DirectorySeparatorChar
     End Sub
 
     Public Function NaTela(Of T)(ByVal trabalho As Func(Of T)) As T
@@ -84,16 +97,6 @@ Public Module Tela
     Public Sub Aciona(ByVal controle As Control, ByVal sMetodo As String, ByVal e As EventArgs)
         GetType(Control).GetMethod(sMetodo, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {e})
     End Sub
-
-    ''' <summary>
-    ''' Sob o xunit a pasta base do domínio vem sem a barra final, e os programas juntam a ela o nome
-    ''' do arquivo (BaseDirectory + "Project1.exe"); põe uma cópia do arquivo nesse caminho.
-    ''' </summary>
-    Public Function NaPastaDoPrograma(ByVal sNome As String) As String
-        Dim sBase As String = AppDomain.CurrentDomain.BaseDirectory
-        If Not IO.File.Exists(sBase & sNome) Then IO.File.Copy(IO.Path.Combine(sBase, sNome), sBase & sNome)
-        Return sBase & sNome
-    End Function
 
     ''' <summary>
     ''' Define as placas do substituto para a próxima tela aberta.

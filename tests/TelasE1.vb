@@ -395,7 +395,6 @@ Public Class TelasE1
         Assert.Equal("Por favor, libere a porta 623 UDP em seu firewall", RespondeCaixa())
         Assert.Empty(Monitores())
 
-        NaPastaDoPrograma("Project1.exe")
         Aviso("btnMonitorarSinalizacaoR2", DialogResult.Yes)
         Assert.True(Espera(Function() Monitores().Count = 1, 10000))
         For Each monitor As Process In Monitores()
