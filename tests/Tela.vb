@@ -43,6 +43,14 @@ Public Module Tela
         mensageiro.BeginInvoke(New Action(AddressOf botao.PerformClick))
     End Sub
 
+    ''' <summary>
+    ''' Clica num controle que não tem PerformClick (caixa de marcar, caixa numérica, caixa de texto):
+    ''' chama o OnClick dele, como o clique do usuário. Roda dentro de NaTela.
+    ''' </summary>
+    Public Sub Clica(ByVal controle As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(controle, {EventArgs.Empty})
+    End Sub
+
     Public Function Espera(ByVal condicao As Func(Of Boolean), Optional ByVal nMs As Integer = 5000) As Boolean
         Dim relogio As Stopwatch = Stopwatch.StartNew()
         Do

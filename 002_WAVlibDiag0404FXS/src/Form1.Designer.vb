@@ -157,7 +157,7 @@ Partial Class Form1
         Me.gpbDiscagem.Controls.Add(Me.Label17)
         Me.gpbDiscagem.Controls.Add(Me.btnDesliga)
         Me.gpbDiscagem.Controls.Add(Me.btnAtende)
-        Me.gpbDiscagem.Location = New System.Drawing.Point(0, 0)
+        Me.gpbDiscagem.Location = New System.Drawing.Point(6, 77)
         Me.gpbDiscagem.Name = "gpbDiscagem"
         Me.gpbDiscagem.Size = New System.Drawing.Size(223, 134)
         Me.gpbDiscagem.TabIndex = 7
@@ -493,7 +493,6 @@ Partial Class Form1
         '
         'gpbConfigurar
         '
-        Me.gpbConfigurar.Controls.Add(Me.gpbDiscagem)
         Me.gpbConfigurar.Controls.Add(Me.btnSetFlash)
         Me.gpbConfigurar.Controls.Add(Me.txtTempoFlashMax)
         Me.gpbConfigurar.Controls.Add(Me.Label5)
@@ -739,6 +738,7 @@ Partial Class Form1
         '
         'gpbComandosGerais
         '
+        Me.gpbComandosGerais.Controls.Add(Me.gpbDiscagem)
         Me.gpbComandosGerais.Controls.Add(Me.gbpDeteccaoPulso)
         Me.gpbComandosGerais.Controls.Add(Me.gpbConfigurar)
         Me.gpbComandosGerais.Controls.Add(Me.chkHabilitaFSK)

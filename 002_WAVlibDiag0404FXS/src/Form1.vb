@@ -268,9 +268,10 @@ Public Class Form1
     End Sub
 
     'Botão que atribui o dispositivo a ser utilizado
-    Private Sub NumericUpDown1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.Click
+    Private Sub NumericUpDown1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
 
-        nPortaEmUso = CShort(txtCanal.Text)
+        ' Value, não Text: no ValueChanged o Text ainda traz o valor anterior
+        nPortaEmUso = CShort(txtCanal.Value)
 
         ' Interface 2, which is logged as FXO at start, gets the dial group. Every other interface
         ' gets the ring and configuration controls.
@@ -286,8 +287,8 @@ Public Class Form1
             btnDesligaRing.Visible = True
         End If
 
-        ' For a card of type 22032, the choice depends on nCanal for the port rather than on the
-        ' interface read above. The last matching card decides.
+        ' For a card of type 22032, the choice depends on nCanal, the interface the port reported
+        ' at driver start, rather than on the interface read above. The last matching card decides.
         For i As Integer = 1 To vlib.GetCardsCount()
             If vlib.GetCardType(i) = 22032 Then
                 If nCanal(nPortaEmUso) = 2 Then
@@ -458,6 +459,7 @@ Public Class Form1
                 ' para saber em qual modo as portas estão configuradas.
                 ' Caso seja POTS, analógico, informa através de qual interface.
                 nInterfaceStatus = vlib.GetPortInterface(CShort(i))
+                nCanal(i) = nInterfaceStatus
 
                 ' The Select logs only, and the port setup does not depend on the interface found.
                 Select Case nInterfaceStatus

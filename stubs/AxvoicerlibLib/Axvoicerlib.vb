@@ -663,7 +663,8 @@ Public Class Axvoicerlib
     End Sub
 
     ''' <summary>
-    ''' Fala um texto (valor, data, cardinal, hora ou número): começa e termina de uma vez.
+    ''' Fala um texto (valor, data, cardinal, hora ou número): começa e termina de uma vez. A última
+    ''' fala aceita fica em Ajuste, como um ajuste.
     ''' </summary>
     Private Function Fala(ByVal sNome As String, ByVal nPorta As Short, ByVal ParamArray args() As Object) As Short
         Dim nRet As Short = VerificaPorta(nPorta)
@@ -671,10 +672,7 @@ Public Class Axvoicerlib
             Posta(New _DvoicerlibEvents_OnPlayStartEvent(nPorta))
             Posta(New _DvoicerlibEvents_OnPlayStopEvent(nPorta, 0))
         End If
-        Dim todos As New List(Of Object)
-        todos.Add(nPorta)
-        todos.AddRange(args)
-        Return Responde(sNome, nRet, todos.ToArray())
+        Return Ajusta(sNome, nRet, nPorta, args)
     End Function
 
     Public Function PlayCurrency(ByVal nPorta As Short, ByVal sTexto As String, ByVal sTerminadores As String, ByVal nOpcao As Integer) As Short
