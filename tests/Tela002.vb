@@ -1,74 +1,20 @@
 ' Testes da tela FXS/FXO, 002_WAVlibDiag0404FXS: um teste por tarefa e as regras em que elas se
-' apoiam. Cada teste passa pelo Form1 que o programa cria (a instância padrão) e joga a linha pelo
-' substituto da placa: portas 1 a 4 FXO (22032), 5 a 8 FXS (19480).
+' apoiam, pelo Form1 do programa e pelo lado da linha do substituto da placa: portas 1 a 4 FXO
+' (22032), 5 a 8 FXS (19480).
 Public Class Tela002
-    Implements IDisposable
+    Inherits TelaAnalogica
 
     Private Const PLACAS_FX As String = "22032:4:2;19480:4:5"
-    Private tela As Form
-    Private vlib As Axvoicerlib
 
-    Private Function C(ByVal sNome As String) As Object
-        Return Membro(tela, sNome)
+    Protected Overrides Function Form1() As Form
+        Return WAVlibDiag0404FXS.My.MyProject.Forms.Form1
     End Function
 
-    Private Function Log() As String
-        Return NaTela(Function() C("memStatus").Text)
-    End Function
-
-    ''' <summary>
-    ''' Espera a linha aparecer no log.
-    ''' </summary>
-    Private Function Mostra(ByVal sTexto As String) As Boolean
-        Return Espera(Function() C("memStatus").Text.Contains(sTexto))
-    End Function
-
-    Private Function Conta(ByVal sTexto As String) As Integer
-        Return Log().Split({sTexto}, StringSplitOptions.None).Length - 1
-    End Function
-
-    ''' <summary>
-    ''' Abre a tela do programa e, se pedido, clica em Inicia Driver.
-    ''' </summary>
-    Private Sub Abre(Optional ByVal sPlacas As String = PLACAS_FX, Optional ByVal bInicia As Boolean = True)
-        Placas(sPlacas)
-        tela = NaTela(Function()
-                          Dim f As Form = WAVlibDiag0404FXS.My.MyProject.Forms.Form1
-                          f.Show()
-                          If bInicia Then Membro(f, "btnIniciaDriver").PerformClick()
-                          Return f
-                      End Function)
-        vlib = CType(C("vlib"), Axvoicerlib)
-    End Sub
-
-    Private Sub Clique(ByVal ParamArray botoes() As String)
-        NaTela(Sub()
-                   For Each sBotao As String In botoes
-                       C(sBotao).PerformClick()
-                   Next
-               End Sub)
-    End Sub
-
-    Private Sub Canal(ByVal nPorta As Integer)
-        NaTela(Sub() C("txtCanal").Value = nPorta)
-    End Sub
-
-    Private Sub Linha(ByVal e As Object)
-        NaTela(Sub() vlib.Simula(e))
-    End Sub
-
-    Private Function Ajuste(ByVal sNome As String, ByVal nAlvo As Integer) As String
-        Return NaTela(Function() vlib.Ajuste(sNome, nAlvo))
-    End Function
-
-    ' A tela não fecha com o driver rodando: Finaliza Driver antes.
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If tela Is Nothing OrElse tela.IsDisposed Then Return
-        NaTela(Sub()
-                   If vlib.DriverEnabled Then C("btnFinalizaDriver").PerformClick()
-                   tela.Close()
-               End Sub)
-    End Sub
+    Protected Overrides ReadOnly Property PlacasPadrao() As String
+        Get
+            Return PLACAS_FX
+        End Get
+    End Property
 
     <Fact>
     Public Sub Abertura_MostraVersoesDaBiblioteca()
@@ -162,9 +108,7 @@ Public Class Tela002
         Canal(5)
 
         Clique("btnGetDigits")
-        For Each cDigito As Char In "12#"
-            Linha(New _DvoicerlibEvents_OnDigitDetectedEvent(5, AscW(cDigito)))
-        Next
+        Digitos(5, "12#")
 
         Assert.True(Mostra("(Porta 5) - (OnDigitsReceived) -> Recebeu digito finalizador: 12#"))
         Assert.Contains("(Porta 5) - (OnDigitDetected) -> Recebeu Digito 1", Log())
@@ -358,8 +302,7 @@ Public Class Tela002
         For Each par As KeyValuePair(Of Short, String) In New Dictionary(Of Short, String) From {
                 {2, "Alcançou máximo de digitos: 12"}, {5, "Recebeu digito finalizador: 12"},
                 {3, "Time-out global 12"}, {4, "Time-out interdigito: 12"}}
-            Linha(New _DvoicerlibEvents_OnDigitDetectedEvent(1, AscW("1"c)))
-            Linha(New _DvoicerlibEvents_OnDigitDetectedEvent(1, AscW("2"c)))
+            Digitos(1, "12")
             Linha(New _DvoicerlibEvents_OnDigitsReceivedEvent(1, par.Key))
             Assert.True(Mostra("(Porta 1) - (OnDigitsReceived) -> " & par.Value))
             Assert.Equal("", NaTela(Function() vlib.ReadDigits(1)))
@@ -403,12 +346,6 @@ Public Class Tela002
     Public Sub Fechar_RecusadoComODriverRodando()
         Abre()
 
-        NaTela(Sub() tela.BeginInvoke(New Action(AddressOf tela.Close)))
-        Assert.Equal("Exemplo - Voicerlib", RespondeCaixa())
-        Assert.True(NaTela(Function() tela.Visible))
-
-        Clique("btnFinalizaDriver")
-        NaTela(Sub() tela.Close())
-        Assert.True(tela.IsDisposed)
+        FechaSoComODriverParado()
     End Sub
 End Class

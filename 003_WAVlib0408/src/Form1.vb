@@ -1120,7 +1120,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.Click
+    Private Sub txtCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
         '=====================================================
         '[txtCanal_ValueChanged]
         '
@@ -1159,7 +1159,8 @@ Public Class Form1
         End If
 
         'Atribui resultado de txtCanal
-        nPortaEmUso = CShort(txtCanal.Text)
+        ' Value, não Text: no ValueChanged o Text ainda traz o valor anterior
+        nPortaEmUso = CShort(txtCanal.Value)
 
         'Controla porta Fora do Limite Sequer
         If nPortaEmUso < txtCanal.Minimum Then

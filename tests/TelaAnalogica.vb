@@ -1,0 +1,96 @@
+' Base dos testes das telas analógicas, 002 e 003: abre o Form1 do programa (a instância padrão),
+' clica, joga a linha pelo substituto da placa e lê o log memStatus. As duas telas não fecham com o
+' driver rodando; Dispose clica em Finaliza Driver antes de fechar.
+Public MustInherit Class TelaAnalogica
+    Implements IDisposable
+
+    Protected tela As Form
+    Protected vlib As Axvoicerlib
+
+    ''' <summary>
+    ''' A instância padrão do Form1 do programa; roda na thread de tela.
+    ''' </summary>
+    Protected MustOverride Function Form1() As Form
+
+    Protected MustOverride ReadOnly Property PlacasPadrao() As String
+
+    ''' <summary>
+    ''' Abre a tela e, se pedido, clica em Inicia Driver.
+    ''' </summary>
+    Protected Sub Abre(Optional ByVal sPlacas As String = Nothing, Optional ByVal bInicia As Boolean = True)
+        Placas(If(sPlacas, PlacasPadrao))
+        tela = NaTela(Function()
+                          Dim f As Form = Form1()
+                          f.Show()
+                          If bInicia Then Membro(f, "btnIniciaDriver").PerformClick()
+                          Return f
+                      End Function)
+        vlib = CType(C("vlib"), Axvoicerlib)
+    End Sub
+
+    Protected Function C(ByVal sNome As String) As Object
+        Return Membro(tela, sNome)
+    End Function
+
+    Protected Function Log() As String
+        Return NaTela(Function() CStr(C("memStatus").Text))
+    End Function
+
+    ''' <summary>
+    ''' Espera o texto aparecer no log.
+    ''' </summary>
+    Protected Function Mostra(ByVal sTexto As String) As Boolean
+        Return Espera(Function() C("memStatus").Text.Contains(sTexto))
+    End Function
+
+    Protected Function Conta(ByVal sTexto As String) As Integer
+        Return Log().Split({sTexto}, StringSplitOptions.None).Length - 1
+    End Function
+
+    Protected Sub Clique(ByVal ParamArray botoes() As String)
+        NaTela(Sub()
+                   For Each sBotao As String In botoes
+                       C(sBotao).PerformClick()
+                   Next
+               End Sub)
+    End Sub
+
+    Protected Sub Canal(ByVal nPorta As Integer)
+        NaTela(Sub() C("txtCanal").Value = nPorta)
+    End Sub
+
+    Protected Sub Linha(ByVal e As Object)
+        NaTela(Sub() vlib.Simula(e))
+    End Sub
+
+    Protected Function Ajuste(ByVal sNome As String, ByVal nAlvo As Integer) As String
+        Return NaTela(Function() vlib.Ajuste(sNome, nAlvo))
+    End Function
+
+    Protected Sub Digitos(ByVal nPorta As Short, ByVal sDigitos As String)
+        For Each cDigito As Char In sDigitos
+            Linha(New _DvoicerlibEvents_OnDigitDetectedEvent(nPorta, AscW(cDigito)))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Fechar com o driver rodando abre uma caixa e não fecha; depois de Finaliza Driver, fecha.
+    ''' </summary>
+    Protected Sub FechaSoComODriverParado()
+        NaTela(Sub() tela.BeginInvoke(New Action(AddressOf tela.Close)))
+        Assert.Equal("Exemplo - Voicerlib", RespondeCaixa())
+        Assert.True(NaTela(Function() tela.Visible))
+
+        Clique("btnFinalizaDriver")
+        NaTela(Sub() tela.Close())
+        Assert.True(tela.IsDisposed)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If tela Is Nothing OrElse tela.IsDisposed Then Return
+        NaTela(Sub()
+                   If vlib.DriverEnabled Then C("btnFinalizaDriver").PerformClick()
+                   tela.Close()
+               End Sub)
+    End Sub
+End Class
