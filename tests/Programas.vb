@@ -36,6 +36,8 @@ Public Class Programas
 
     <Theory>
     <InlineData("VB0404GSM.exe", "4004:4:4", "GetLibVersion(")>
+    <InlineData("WAVlibDiag0404FXS.exe", "22032:4:2;19480:4:5", "GetLibVersion(")>
+    <InlineData("WAVlib0408.exe", "16904:8:3", "GetLibVersion(")>
     <InlineData("WAVlibDiagE1.exe", "17984:60:1;18944:30:1", "StartVoicerLib() = 0")>
     <InlineData("WAVlibE1.exe", "17984:60:1;18944:30:1", "StartVoicerLib() = 0")>
     Public Sub Programa_AbreOForm1PeloApplicationFramework(ByVal sExe As String, ByVal sPlacas As String, ByVal sLinha As String)

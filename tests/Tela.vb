@@ -56,6 +56,14 @@ Public Module Tela
         mensageiro.BeginInvoke(New Action(AddressOf botao.PerformClick))
     End Sub
 
+    ''' <summary>
+    ''' Clica num controle que não tem PerformClick (caixa de marcar, caixa numérica, caixa de texto):
+    ''' chama o OnClick dele, como o clique do usuário. Roda dentro de NaTela.
+    ''' </summary>
+    Public Sub Clica(ByVal controle As Control)
+        Aciona(controle, "OnClick", EventArgs.Empty)
+    End Sub
+
     Public Function Espera(ByVal condicao As Func(Of Boolean), Optional ByVal nMs As Integer = 5000) As Boolean
         Dim relogio As Stopwatch = Stopwatch.StartNew()
         Do
@@ -88,6 +96,22 @@ Public Module Tela
                    Return False
                End Function, nMs)
         Return sTexto
+    End Function
+
+    ''' <summary>
+    ''' Escolhe um arquivo no diálogo que o botão abre: o diálogo já vem com ele e é respondido com
+    ''' OK. Devolve o caminho do arquivo, numa pasta só dele.
+    ''' </summary>
+    Public Function EscolheArquivo(ByVal botao As Button, ByVal dialogo As OpenFileDialog) As String
+        Dim sArquivo As String = IO.Path.Combine(IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "escolha")).FullName, "escolhido.wav")
+        IO.File.WriteAllBytes(sArquivo, New Byte(99) {})
+        NaTela(Sub() dialogo.FileName = sArquivo)
+        ClicaSemEsperar(botao)
+        ' O diálogo do Mono monta a lista de arquivos numa thread própria; fechá-lo antes disso derruba
+        ' o processo.
+        Thread.Sleep(1000)
+        RespondeCaixa(DialogResult.OK)
+        Return sArquivo
     End Function
 
     ''' <summary>

@@ -210,7 +210,7 @@ Public Class Tela001
         Assert.Contains("(Porta 1) - (OnGSMMemory) - 0/30", Log())
 
         NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnGSMMemoryFullEvent(1)))
-        Assert.NotNull(RespondeCaixa())
+        Assert.Equal("(OnGSMMemoryFull) - Porta 1 com memoria cheia", RespondeCaixa())
     End Sub
 
     <Fact>

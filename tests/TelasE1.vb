@@ -370,15 +370,7 @@ Public Class TelasE1
     <Theory, InlineData("004"), InlineData("005")>
     Public Sub ArquivoELog_EscolheOArquivoELimpaOLog(ByVal sPrograma As String)
         Abre(sPrograma, sCanal:="3")
-        Dim sPasta As String = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), "telase1")).FullName
-        Dim sEscolhido As String = IO.Path.Combine(sPasta, "escolhido.wav")
-        IO.File.WriteAllBytes(sEscolhido, New Byte(99) {})
-        NaTela(Sub() C("OpenFileDialogArquivoAudio").FileName = sEscolhido)
-        ClicaSemEsperar(CType(C("btnProcuraArquivo"), Button))
-        ' O diálogo do Mono monta a lista de arquivos numa thread própria; fechá-lo antes disso derruba
-        ' o processo.
-        Thread.Sleep(1000)
-        RespondeCaixa(DialogResult.OK)
+        Dim sEscolhido As String = EscolheArquivo(C("btnProcuraArquivo"), C("OpenFileDialogArquivoAudio"))
         Assert.True(Espera(Function() C("txtCaminhoArquivo").Text = sEscolhido))
 
         NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnRingDetectedEvent(3)))
