@@ -391,6 +391,7 @@ Public Class TelasE1
         Assert.True(Espera(Function() Monitores().Count = 1, 10000))
         For Each monitor As Process In Monitores()
             monitor.Kill()
+            monitor.WaitForExit()
         Next
     End Sub
 
