@@ -953,8 +953,9 @@ Public Class Axvoicerlib
     End Sub
 
     ''' <summary>
-    ''' O último ajuste aceito: por exemplo Ajuste("SetPlayFormat", 3) dá o formato da porta 3, e
-    ''' Ajuste("SetCardSyncMode", 1) o sincronismo da placa 1. Nothing quando nunca foi ajustado.
+    ''' O último ajuste aceito (ou a última fala, ou chamada GSM): por exemplo Ajuste("SetPlayFormat",
+    ''' 3) dá o formato da porta 3, e Ajuste("SetCardSyncMode", 1) o sincronismo da placa 1. Nothing
+    ''' quando nunca foi aceito.
     ''' </summary>
     Public Function Ajuste(ByVal sNome As String, ByVal nAlvo As Integer) As String
         Dim sValor As String = Nothing
