@@ -1,39 +1,16 @@
 ' Testes da tela GSM, 001_VB0404GSM: cada teste passa pelo Form1 que o programa cria (a instância
 ' padrão) e joga a linha pelo substituto da placa, uma placa GSM de 4 portas.
 Public Class Tela001
-    Implements IDisposable
+    Inherits TelaDeTeste
 
-    Private tela As Form
-    Private vlib As Axvoicerlib
-
-    Private Function C(ByVal sNome As String) As Object
-        Return Membro(tela, sNome)
-    End Function
-
-    Private Function Log() As String
-        Return NaTela(Function() C("memLog").Text)
-    End Function
-
-    Private Function EsperaLog(ByVal sLinha As String) As Boolean
-        Return Espera(Function() C("memLog").Text.Contains(sLinha))
-    End Function
-
-    Private Sub Clica(ByVal ParamArray botoes() As String)
-        NaTela(Sub()
-                   For Each sBotao As String In botoes
-                       C(sBotao).PerformClick()
-                   Next
-               End Sub)
-    End Sub
+    Protected Overrides ReadOnly Property NomeDoLog() As String
+        Get
+            Return "memLog"
+        End Get
+    End Property
 
     Private Sub Abre()
-        Placas("4004:4:4")
-        tela = NaTela(Function()
-                          Dim f As Form = VB0404GSM.My.MyProject.Forms.Form1
-                          f.Show()
-                          Return f
-                      End Function)
-        vlib = CType(C("vlib"), Axvoicerlib)
+        AbreTela("4004:4:4", Function() VB0404GSM.My.MyProject.Forms.Form1)
     End Sub
 
     ''' <summary>
@@ -42,15 +19,11 @@ Public Class Tela001
     ''' </summary>
     Private Sub Prepara(Optional ByVal bProntas As Boolean = True)
         Abre()
-        Clica("btnIniciaVoicerlib")
+        Clique("btnIniciaVoicerlib")
         If bProntas Then
-            Clica("btnCriaThread")
+            Clique("btnCriaThread")
             Assert.True(EsperaLog("(Porta 4) - (OnGSMReady) - Porta OK"))
         End If
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If tela IsNot Nothing Then NaTela(Sub() If Not tela.IsDisposed Then tela.Close())
     End Sub
 
     <Fact>
@@ -66,11 +39,11 @@ Public Class Tela001
     Public Sub IniciaEFinaliza_RetornoNoLogEOFechamentoFinaliza()
         Abre()
 
-        Clica("btnIniciaVoicerlib", "btnIniciaVoicerlib")
+        Clique("btnIniciaVoicerlib", "btnIniciaVoicerlib")
         Assert.True(vlib.DriverEnabled)
-        Clica("btnFinalizaVoicerlib")
+        Clique("btnFinalizaVoicerlib")
         Assert.False(vlib.DriverEnabled)
-        Clica("btnIniciaVoicerlib")
+        Clique("btnIniciaVoicerlib")
         NaTela(Sub() tela.Close())
 
         Assert.False(vlib.DriverEnabled)
@@ -82,7 +55,7 @@ Public Class Tela001
         Prepara(False)
 
         ' Discar antes do OnGSMReady: recusado
-        Clica("btnCriaThread", "btnDiscar")
+        Clique("btnCriaThread", "btnDiscar")
         Assert.Contains("(Porta 1) -  (btnDiscar_Click) - Evento OnGSMReady nao OK", Log())
         Assert.True(EsperaLog("(Porta 4) - (OnGSMReady) - Porta OK"))
         NaTela(Sub()
@@ -193,7 +166,7 @@ Public Class Tela001
                    C("btnListaSMS").PerformClick()
                End Sub)
         Assert.True(EsperaLog("(Porta 1) - (OnGSMReturnOK) - GSMGetIndexListSMS1,2,3"))
-        Clica("btnLerSMS")
+        Clique("btnLerSMS")
         Assert.True(EsperaLog("(Porta 1) - (OnGSMSMSReceived) - GSMSMS - primeiro"))
 
         NaTela(Sub()
@@ -209,7 +182,7 @@ Public Class Tela001
         Assert.Contains("(Porta 1) - GSMReadAndDeleteSMS - Não há SMS nesse índice", Log())
         Assert.Contains("(Porta 1) - (OnGSMMemory) - 0/30", Log())
 
-        NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnGSMMemoryFullEvent(1)))
+        Linha(New _DvoicerlibEvents_OnGSMMemoryFullEvent(1))
         Assert.Equal("(OnGSMMemoryFull) - Porta 1 com memoria cheia", RespondeCaixa())
     End Sub
 
@@ -250,9 +223,9 @@ Public Class Tela001
     Public Sub GravaParaEReproduzOArquivo_EventosPeloStatus()
         Prepara()
 
-        Clica("btnIniciaGravacao")
+        Clique("btnIniciaGravacao")
         Assert.True(EsperaLog("(Porta 1) - (OnRecording) - Gravando..."))
-        Clica("btnParaGravacao", "btnReproduzArquivo", "btnDesligar")
+        Clique("btnParaGravacao", "btnReproduzArquivo", "btnDesligar")
         Assert.True(EsperaLog("(Porta 1) - (OnPlayStop) - A mensagem foi interrompida pela chamada do metodo StopPlayFile"))
         Assert.Contains("(Porta 1) - (OnRecordStop) - A mensagem foi interrompida pela chamada do metodo StopRecordFile", Log())
 
@@ -268,7 +241,7 @@ Public Class Tela001
     Public Sub Restartar_EOSIMPostoReiniciamAPorta()
         Prepara()
 
-        Clica("btnLimpaLog", "btnRestartar")
+        Clique("btnLimpaLog", "btnRestartar")
         Assert.True(EsperaLog("(Porta 1) - (OnGSMReady) - Porta OK"))
 
         NaTela(Sub()
@@ -324,20 +297,20 @@ Public Class Tela001
 
         ' O Mono não abre um documento por Process.Start: o arquivo existe, mas não é executável, e
         ' ele responde "acesso negado" (5); um arquivo que não existisse daria 2.
-        Dim erro As Exception = Assert.ThrowsAny(Of Exception)(Sub() Clica("btnLeiaMe"))
+        Dim erro As Exception = Assert.ThrowsAny(Of Exception)(Sub() Clique("btnLeiaMe"))
         Assert.Equal(5, CType(erro.GetBaseException(), ComponentModel.Win32Exception).NativeErrorCode)
     End Sub
 
     <Fact>
     Public Sub PortaNaoPronta_CadaBotaoRecusaComUmaLinhaNoLog()
         Prepara()
-        NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnGSMReadyEvent(1, 0)))
+        Linha(New _DvoicerlibEvents_OnGSMReadyEvent(1, 0))
         Assert.True(EsperaLog("(Porta 1) - (OnGSMReady) - Porta nao OK"))
 
         For Each sBotao As String In {"btnDiscar", "btnAtender", "btnDesligar", "btnEnviarSMS", "btnLerSMS", "btnListaSMS", "btnApagarSMS",
                                       "btnApagarTodosSMS", "btnSignal", "btnConfigurar", "btnIniciaGravacao", "btnParaGravacao",
                                       "btnReproduzArquivo", "btnRestartar"}
-            Clica("btnLimpaLog", sBotao)
+            Clique("btnLimpaLog", sBotao)
             Assert.Matches("(?i)^<[^>]+> - \(Porta 1\) - +\(" & sBotao & "_Click\) ?- Evento OnGSMReady nao ok para a porta especificada\s*$", Log())
         Next
     End Sub

@@ -75,7 +75,7 @@ Public Class Tela002
 
         Clique("btnIniciaRing")
         Assert.Equal("A1122223333C, 20, 1", Ajuste("Dial", 5))
-        Assert.True(Mostra("(Porta 5) - (OnAfterDial) -> Iniciou ring com sucesso!"))
+        Assert.True(EsperaLog("(Porta 5) - (OnAfterDial) -> Iniciou ring com sucesso!"))
         Assert.Equal("1, 1", Ajuste("SetRing", 5))
 
         Clique("btnDesligaRing")
@@ -90,7 +90,7 @@ Public Class Tela002
         NaTela(Sub() C("txtNumero").Text = "1234")
 
         Clique("btnDiscar", "btnAtende", "btnFlash", "btnDesliga")
-        Assert.True(Mostra("(Porta 2) - (OnAfterDial) -> Supervisão de linha ALL habilitada com sucesso!"))
+        Assert.True(EsperaLog("(Porta 2) - (OnAfterDial) -> Supervisão de linha ALL habilitada com sucesso!"))
         Assert.Equal("1234, 0, 1", Ajuste("Dial", 2))
         Assert.Equal("1", Ajuste("EnableCallProgress", 2))
         Assert.Equal("0", Ajuste("PickUp", 2))
@@ -110,7 +110,7 @@ Public Class Tela002
         Clique("btnGetDigits")
         Digitos(5, "12#")
 
-        Assert.True(Mostra("(Porta 5) - (OnDigitsReceived) -> Recebeu digito finalizador: 12#"))
+        Assert.True(EsperaLog("(Porta 5) - (OnDigitsReceived) -> Recebeu digito finalizador: 12#"))
         Assert.Contains("(Porta 5) - (OnDigitDetected) -> Recebeu Digito 1", Log())
         Assert.Equal("0, 0", Ajuste("GenerateMF", 5))
         Assert.Equal("", NaTela(Function() vlib.ReadDigits(5)))
@@ -125,19 +125,19 @@ Public Class Tela002
         NaTela(Sub() C("txtArquivoAudio").Text = sTocar)
 
         Clique("btnReproduzir")
-        Assert.True(Mostra("(Porta 5) - (OnPlayStart) -> Iniciando Playback"))
+        Assert.True(EsperaLog("(Porta 5) - (OnPlayStart) -> Iniciando Playback"))
         Clique("btnPararReproducao")
-        Assert.True(Mostra("(OnPlayStop) -> Mensagem Interrompida Manualmente"))
+        Assert.True(EsperaLog("(OnPlayStop) -> Mensagem Interrompida Manualmente"))
         Assert.Equal("0", Ajuste("SetPlayFormat", 5))
 
         NaTela(Sub() C("txtArquivoAudio").Text = sGravar)
         Clique("btnGravar")
-        Assert.True(Mostra("(OnRecordStart) -> Gravando no Arquivo " & sGravar))
-        Assert.True(Mostra("(Porta 5) - (OnRecording) -> Gravando 1 segundos"))
+        Assert.True(EsperaLog("(OnRecordStart) -> Gravando no Arquivo " & sGravar))
+        Assert.True(EsperaLog("(Porta 5) - (OnRecording) -> Gravando 1 segundos"))
         Assert.Equal("0", Ajuste("SetRecordFormat", 5))
         Assert.Equal("4", Ajuste("SetRecordGain", 5))
         Clique("btnPararGravacao")
-        Assert.True(Mostra("(OnRecordStop) -> Gravação Interrompida"))
+        Assert.True(EsperaLog("(OnRecordStop) -> Gravação Interrompida"))
 
         ' O buffer de entrada foi liberado: gravar de novo funciona
         Clique("btnGravar")
@@ -201,12 +201,12 @@ Public Class Tela002
         Linha(New _DvoicerlibEvents_OnAudioSignalDetectedEvent(1, 254))
         Linha(New _DvoicerlibEvents_OnErrorDetectedEvent(2, 7))
         Linha(New _DvoicerlibEvents_OnFaxDetectedEvent(3))
-        Assert.True(Mostra("(Porta 3) - (OnFaxDetected) -> Detectou Fax"))
+        Assert.True(EsperaLog("(Porta 3) - (OnFaxDetected) -> Detectou Fax"))
         NaTela(Sub() C("chkMostraEventosAudio").Checked = True)
         Linha(New _DvoicerlibEvents_OnAudioSignalDetectedEvent(1, 255))
         Linha(New _DvoicerlibEvents_OnFlashDetectedEvent(4))
 
-        Assert.True(Mostra("(Porta 4) - (OnFlashDetected) -> Detectou Flash"))
+        Assert.True(EsperaLog("(Porta 4) - (OnFlashDetected) -> Detectou Flash"))
         Assert.Contains("(Porta 1) - (OnCallerID) -> CallerID: 1133334444 - Nome:Maria", Log())
         Assert.Contains("(Porta 2) - (OnErrorDetected) -> Erro código: 7", Log())
         Assert.Contains("(OnAudioSignalDetected) -> Audio - FF", Log())
@@ -269,7 +269,7 @@ Public Class Tela002
         Assert.True(Espera(Function() vlib.Ajuste("GenerateMF", 5) = "5, 0"))
 
         Linha(New _DvoicerlibEvents_OnLineOffEvent(5))
-        Assert.True(Mostra("(Porta 5) - (OnLineOff) -> Desligou o Fone (Aparelho)"))
+        Assert.True(EsperaLog("(Porta 5) - (OnLineOff) -> Desligou o Fone (Aparelho)"))
         Assert.Equal("0, 0", Ajuste("GenerateMF", 5))
         Clique("btnIniciaRing", "btnDesligaRing")
         Linha(New _DvoicerlibEvents_OnLineReadyEvent(5))
@@ -284,7 +284,7 @@ Public Class Tela002
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(5))
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(6))
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(5))
-        Assert.True(Mostra("(Porta 5) - (OnRingDetected) -> 2 Ring(s)"))
+        Assert.True(EsperaLog("(Porta 5) - (OnRingDetected) -> 2 Ring(s)"))
         Assert.Contains("(Porta 6) - (OnRingDetected) -> 1 Ring(s)", Log())
 
         Clique("btnDesligaRing")
@@ -301,7 +301,7 @@ Public Class Tela002
                 {3, "Time-out global 12"}, {4, "Time-out interdigito: 12"}}
             Digitos(1, "12")
             Linha(New _DvoicerlibEvents_OnDigitsReceivedEvent(1, par.Key))
-            Assert.True(Mostra("(Porta 1) - (OnDigitsReceived) -> " & par.Value))
+            Assert.True(EsperaLog("(Porta 1) - (OnDigitsReceived) -> " & par.Value))
             Assert.Equal("", NaTela(Function() vlib.ReadDigits(1)))
         Next
         ' Porta FXO: o dígito não gera MF

@@ -24,7 +24,7 @@ Public Class Tela003
                    C("txtArquivoDeAudio").Text = sArquivo
                    C("btnGravar").PerformClick()
                End Sub)
-        Assert.True(Mostra("(OnRecordStart) -> Gravando no Arquivo " & sArquivo))
+        Assert.True(EsperaLog("(OnRecordStart) -> Gravando no Arquivo " & sArquivo))
         Return sArquivo
     End Function
 
@@ -92,7 +92,7 @@ Public Class Tela003
         Assert.Equal("1", Ajuste("EnableCallProgress", 1))
         Assert.Equal("150, 0", Ajuste("Flash", 1))
         Assert.Equal("1234, 0, 1", Ajuste("Dial", 1))
-        Assert.True(Mostra("(Porta 1) - (OnAfterDial) -> Supervisão de atendimento habilitada com sucesso!"))
+        Assert.True(EsperaLog("(Porta 1) - (OnAfterDial) -> Supervisão de atendimento habilitada com sucesso!"))
         Assert.Contains("(Porta 1) - (OnAfterFlash) -> Terminou de Executar Flash", Log())
 
         Clique("btnDesliga")
@@ -107,7 +107,7 @@ Public Class Tela003
         Clique("btnGetDigits")
         Digitos(1, "12#")
 
-        Assert.True(Mostra("(Porta 1) - (OnDigitsReceived) -> Recebeu digito finalizador: 12#"))
+        Assert.True(EsperaLog("(Porta 1) - (OnDigitsReceived) -> Recebeu digito finalizador: 12#"))
         Assert.Contains("(Porta 1) - (OnDigitDetected) -> Recebeu Digito 2", Log())
         Assert.Equal("", NaTela(Function() vlib.ReadDigits(1)))
     End Sub
@@ -122,17 +122,17 @@ Public Class Tela003
                End Sub)
 
         Clique("btnFalar")
-        Assert.True(Mostra("(Porta 1) - (OnPlayStart) -> Iniciando Playback"))
+        Assert.True(EsperaLog("(Porta 1) - (OnPlayStart) -> Iniciando Playback"))
         Clique("btnPararReproducao")
-        Assert.True(Mostra("(OnPlayStop) -> Mensagem Interrompida Manualmente"))
+        Assert.True(EsperaLog("(OnPlayStop) -> Mensagem Interrompida Manualmente"))
         Assert.Equal("4", Ajuste("SetPlayFormat", 1))
 
         Dim sGravar As String = GravaSemMonitorar()
-        Assert.True(Mostra("(Porta 1) - (OnRecording) -> Gravando 1 segundos"))
+        Assert.True(EsperaLog("(Porta 1) - (OnRecording) -> Gravando 1 segundos"))
         Assert.Equal("4", Ajuste("SetRecordFormat", 1))
         Assert.Equal("4", Ajuste("SetRecordGain", 1))
         Clique("btnPararGravacao")
-        Assert.True(Mostra("(OnRecordStop) -> Gravação Interrompida"))
+        Assert.True(EsperaLog("(OnRecordStop) -> Gravação Interrompida"))
         IO.File.Delete(sTocar)
         IO.File.Delete(sGravar)
     End Sub
@@ -200,11 +200,11 @@ Public Class Tela003
         Linha(New _DvoicerlibEvents_OnLineReadyEvent(6))
         Linha(New _DvoicerlibEvents_OnAudioSignalDetectedEvent(6, 254))
         Linha(New _DvoicerlibEvents_OnLineOffEvent(6))
-        Assert.True(Mostra("(Porta 6) - (OnLineOff) -> Desligou o Fone (Aparelho)"))
+        Assert.True(EsperaLog("(Porta 6) - (OnLineOff) -> Desligou o Fone (Aparelho)"))
         NaTela(Sub() C("chkMostraEvAudio").Checked = True)
         Linha(New _DvoicerlibEvents_OnAudioSignalDetectedEvent(6, 255))
 
-        Assert.True(Mostra("(Porta 6) - (OnAudioSignalDetected) -> Audio - FF"))
+        Assert.True(EsperaLog("(Porta 6) - (OnAudioSignalDetected) -> Audio - FF"))
         Dim sLog As String = Log()
         Assert.Contains("(Porta 2) - (OnCallerID) -> CallerID: 1133334444 - Nome:Maria", sLog)
         Assert.Contains("(Porta 2) - (OnAnswerDetected) -> Detectou Atendimento por TIMEOUT", sLog)
@@ -250,7 +250,7 @@ Public Class Tela003
 
         ' Marcada: a gravação da porta 1 para e a monitoração e o buffer vão para a porta 2
         Canal(2)
-        Assert.True(Mostra("(Porta 1) - (OnRecordStop) -> Gravação Interrompida"))
+        Assert.True(EsperaLog("(Porta 1) - (OnRecordStop) -> Gravação Interrompida"))
         NaTela(Sub()
                    Assert.False(vlib.IsRecording(1))
                    Assert.Equal("0", vlib.Ajuste("AudioMonitor", 1))
@@ -289,9 +289,9 @@ Public Class Tela003
         If Not bLigada Then Clique("rbOFFDetecAtend")
 
         Clique("btnDiscar")
-        Assert.True(Mostra("(Porta 1) - (OnAfterDial) -> Terminou de Discar"))
+        Assert.True(EsperaLog("(Porta 1) - (OnAfterDial) -> Terminou de Discar"))
         Linha(New _DvoicerlibEvents_OnAnswerDetectedEvent(1, 0))
-        Assert.True(Mostra("(Porta 1) - (OnAnswerDetected) -> Detectou Atendimento por Presença de AUDIO"))
+        Assert.True(EsperaLog("(Porta 1) - (OnAnswerDetected) -> Detectou Atendimento por Presença de AUDIO"))
 
         Dim sEsperado As String = If(bLigada, "", Nothing)
         Assert.Equal(sEsperado, Ajuste("EnableAnswerDetection", 1))
@@ -304,11 +304,11 @@ Public Class Tela003
 
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(1))
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(2))
-        Assert.True(Mostra("(Porta 2) - (OnRingDetected) -> 2 Ring(s)"))
+        Assert.True(EsperaLog("(Porta 2) - (OnRingDetected) -> 2 Ring(s)"))
 
         Clique("btnDesliga")
         Linha(New _DvoicerlibEvents_OnRingDetectedEvent(3))
-        Assert.True(Mostra("(Porta 3) - (OnRingDetected) -> 1 Ring(s)"))
+        Assert.True(EsperaLog("(Porta 3) - (OnRingDetected) -> 1 Ring(s)"))
     End Sub
 
     <Theory>
@@ -320,7 +320,7 @@ Public Class Tela003
         If bMonitora Then NaTela(Sub() Clica(C("ckMonitorarAudio")))
 
         Clique("btnPararGravacao")
-        Assert.True(Mostra("(OnRecordStop) -> Gravação Interrompida"))
+        Assert.True(EsperaLog("(OnRecordStop) -> Gravação Interrompida"))
 
         ' Buffer ainda ligado: ligá-lo de novo responde 1283
         Assert.Equal(nBufferDepois, NaTela(Function() vlib.EnableInputBuffer(1, 0)))

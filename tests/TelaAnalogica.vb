@@ -2,10 +2,7 @@
 ' clica, joga a linha pelo substituto da placa e lê o log memStatus. As duas telas não fecham com o
 ' driver rodando; Dispose clica em Finaliza Driver antes de fechar.
 Public MustInherit Class TelaAnalogica
-    Implements IDisposable
-
-    Protected tela As Form
-    Protected vlib As Axvoicerlib
+    Inherits TelaDeTeste
 
     ''' <summary>
     ''' A instância padrão do Form1 do programa; roda na thread de tela.
@@ -18,54 +15,17 @@ Public MustInherit Class TelaAnalogica
     ''' Abre a tela e, se pedido, clica em Inicia Driver.
     ''' </summary>
     Protected Sub Abre(Optional ByVal sPlacas As String = Nothing, Optional ByVal bInicia As Boolean = True)
-        Placas(If(sPlacas, PlacasPadrao))
-        tela = NaTela(Function()
-                          Dim f As Form = Form1()
-                          f.Show()
-                          If bInicia Then Membro(f, "btnIniciaDriver").PerformClick()
-                          Return f
-                      End Function)
-        vlib = CType(C("vlib"), Axvoicerlib)
+        AbreTela(If(sPlacas, PlacasPadrao), AddressOf Form1)
+        If bInicia Then Clique("btnIniciaDriver")
     End Sub
-
-    Protected Function C(ByVal sNome As String) As Object
-        Return Membro(tela, sNome)
-    End Function
-
-    Protected Function Log() As String
-        Return NaTela(Function() CStr(C("memStatus").Text))
-    End Function
-
-    ''' <summary>
-    ''' Espera o texto aparecer no log.
-    ''' </summary>
-    Protected Function Mostra(ByVal sTexto As String) As Boolean
-        Return Espera(Function() C("memStatus").Text.Contains(sTexto))
-    End Function
 
     Protected Function Conta(ByVal sTexto As String) As Integer
         Return Log().Split({sTexto}, StringSplitOptions.None).Length - 1
     End Function
 
-    Protected Sub Clique(ByVal ParamArray botoes() As String)
-        NaTela(Sub()
-                   For Each sBotao As String In botoes
-                       C(sBotao).PerformClick()
-                   Next
-               End Sub)
-    End Sub
-
     Protected Sub Canal(ByVal nPorta As Integer)
         NaTela(Sub() C("txtCanal").Value = nPorta)
     End Sub
-
-    Protected Sub Linha(ByVal e As Object)
-        NaTela(Sub() vlib.Simula(e))
-    End Sub
-
-    Protected Function Ajuste(ByVal sNome As String, ByVal nAlvo As Integer) As String
-        Return NaTela(Function() vlib.Ajuste(sNome, nAlvo))
-    End Function
 
     Protected Sub Digitos(ByVal nPorta As Short, ByVal sDigitos As String)
         For Each cDigito As Char In sDigitos
@@ -86,7 +46,7 @@ Public MustInherit Class TelaAnalogica
         Assert.True(tela.IsDisposed)
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overrides Sub Dispose()
         If tela Is Nothing OrElse tela.IsDisposed Then Return
         NaTela(Sub()
                    If vlib.DriverEnabled Then C("btnFinalizaDriver").PerformClick()

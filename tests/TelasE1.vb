@@ -2,38 +2,16 @@
 ' passa pelo Form1 que o programa cria (a instância padrão) e joga a linha pelo substituto da placa;
 ' os que valem para as duas telas rodam nas duas.
 Public Class TelasE1
-    Implements IDisposable
+    Inherits TelaDeTeste
 
     ' Uma VB6060PCI (60 portas, spans 1 e 2) e uma VB3030PCI (30 portas): portas 1 a 60 e 61 a 90.
     Private Const PLACAS_E1 As String = "17984:60:1;18944:30:1"
     Private Const CAMPOS As String = "Atenção, preencha corretamente os campos"
-    Private tela As Form
-    Private vlib As Axvoicerlib
     Private ReadOnly sArquivo As String = IO.Path.Combine(IO.Path.GetTempPath(), "telase1.wav")
 
-    Private Function C(ByVal sNome As String) As Object
-        Return Membro(tela, sNome)
-    End Function
-
-    Private Function Log() As String
-        Return NaTela(Function() CStr(C("memStatus").Text))
-    End Function
-
-    Private Function Mostra(ByVal sPrograma As String, ByVal sPlacas As String) As Form
-        Placas(sPlacas)
-        tela = NaTela(Function()
-                          Dim f As Form
-                          If sPrograma = "004" Then
-                              f = WAVlibDiagE1.My.MyProject.Forms.Form1
-                          Else
-                              f = WAVlibE1.My.MyProject.Forms.Form1
-                          End If
-                          f.Show()
-                          Return f
-                      End Function)
-        vlib = CType(C("vlib"), Axvoicerlib)
-        Return tela
-    End Function
+    Private Sub Mostra(ByVal sPrograma As String, ByVal sPlacas As String)
+        AbreTela(sPlacas, Function() If(sPrograma = "004", CType(WAVlibDiagE1.My.MyProject.Forms.Form1, Form), WAVlibE1.My.MyProject.Forms.Form1))
+    End Sub
 
     ''' <summary>
     ''' Abre a tela, espera o temporizador iniciar a biblioteca e escolhe placa, span e canal.
@@ -48,10 +26,6 @@ Public Class TelasE1
                End Sub)
     End Sub
 
-    Private Sub Clica(ByVal sBotao As String)
-        NaTela(Sub() C(sBotao).PerformClick())
-    End Sub
-
     ''' <summary>
     ''' Clica num botão que deve avisar numa caixa de mensagem, responde e devolve a mensagem.
     ''' </summary>
@@ -61,7 +35,7 @@ Public Class TelasE1
     End Function
 
     Private Sub Alarme(ByVal nPlaca As Short, ByVal nSpan As Short, ByVal nCodigo As Integer, ByVal nDado As Integer)
-        NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnE1AlarmEvent(nPlaca, nSpan, nCodigo, nDado)))
+        Linha(New _DvoicerlibEvents_OnE1AlarmEvent(nPlaca, nSpan, nCodigo, nDado))
         Assert.True(Espera(Function() EstadoAlarme(nPlaca, nSpan, nCodigo) = nDado))
     End Sub
 
@@ -73,10 +47,6 @@ Public Class TelasE1
             Case Else : Return alarmes.ALARM_LOSS_state
         End Select
     End Function
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        If tela IsNot Nothing AndAlso Not tela.IsDisposed Then NaTela(Sub() tela.Close())
-    End Sub
 
     <Theory, InlineData("004"), InlineData("005")>
     Public Sub Inicio_IniciaBibliotecaMostraPlacasEConfiguraAsPortas(ByVal sPrograma As String)
@@ -294,9 +264,9 @@ Public Class TelasE1
         Assert.True(IO.File.Exists(sArquivo))
         Assert.Contains("Setou o fomato de gravação como WavePCM", Log())
         Assert.Contains("Iniciou gravação - Sucesso", Log())
-        Assert.True(Espera(Function() CStr(C("memStatus").Text).Contains("Gravando...")))
+        Assert.True(EsperaLog("Gravando..."))
 
-        Clica("btnPararGravacao")
+        Clique("btnPararGravacao")
         Assert.Contains("Parou a gravação - Sucesso", Log())
         NaTela(Sub() Assert.False(vlib.IsRecording(3)))
     End Sub
@@ -313,7 +283,7 @@ Public Class TelasE1
                End Sub)
         Assert.Equal("Insira o formato do arquivo", Aviso("btnGravar"))
 
-        Clica("btnPararGravacao")
+        Clique("btnPararGravacao")
         Assert.DoesNotContain("gravação", Log())
     End Sub
 
@@ -330,9 +300,9 @@ Public Class TelasE1
                End Sub)
         Assert.Contains("Iniciou reprodução - Sucesso", Log())
 
-        Clica("btnPararReproducao")
+        Clique("btnPararReproducao")
         Assert.Contains("Parou a reprodução - Sucesso", Log())
-        Assert.True(Espera(Function() CStr(C("memStatus").Text).Contains("Finalizou a reprodução do arquivo")))
+        Assert.True(EsperaLog("Finalizou a reprodução do arquivo"))
     End Sub
 
     <Theory, InlineData("004"), InlineData("005")>
@@ -361,7 +331,7 @@ Public Class TelasE1
                    vlib.Simula(New _DvoicerlibEvents_OnRingDetectedEvent(3))
                End Sub)
 
-        Assert.True(Espera(Function() CStr(C("memStatus").Text).Contains("Ring...")))
+        Assert.True(EsperaLog("Ring..."))
         Assert.Equal(1, Log().Split({"Ring..."}, StringSplitOptions.None).Length - 1)
         Assert.DoesNotContain("Gravando...", Log())
         Assert.DoesNotContain("Finalizou", Log())
@@ -373,9 +343,9 @@ Public Class TelasE1
         Dim sEscolhido As String = EscolheArquivo(C("btnProcuraArquivo"), C("OpenFileDialogArquivoAudio"))
         Assert.True(Espera(Function() C("txtCaminhoArquivo").Text = sEscolhido))
 
-        NaTela(Sub() vlib.Simula(New _DvoicerlibEvents_OnRingDetectedEvent(3)))
+        Linha(New _DvoicerlibEvents_OnRingDetectedEvent(3))
         Assert.True(Espera(Function() C("memStatus").Text <> ""))
-        Clica("btnLimpaLog")
+        Clique("btnLimpaLog")
         Assert.Equal("", Log())
     End Sub
 
