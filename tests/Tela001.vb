@@ -78,20 +78,6 @@ Public Class Tela001
     End Sub
 
     <Fact>
-    Public Sub CriaThread_APrimeiraFalhaParaOLaco()
-        Prepara()
-
-        ' O buffer da porta 1 já está ligado: EnableInputBuffer falha e as portas 2 a 4 ficam como estão
-        Dim prontas As Integer() = NaTela(Function()
-                                              C("btnCriaThread").PerformClick()
-                                              Return CType(C("nFlagReady"), Integer()).Clone()
-                                          End Function)
-
-        Assert.Equal({0, 0, 1, 1, 1}, prontas)
-        Assert.Contains("(Porta 1) - EnableInputBuffer - Operação não suportada no estado atual", Log())
-    End Sub
-
-    <Fact>
     Public Sub Chamadas_DiscaAtendeDesligaELogaOsEventos()
         Prepara()
 
@@ -158,16 +144,18 @@ Public Class Tela001
     <Fact>
     Public Sub SMSGuardados_LeListaApagaEContaEmTodasAsPortas()
         Prepara()
+        ' Um SMS de 160 caracteres volta inteiro
+        Dim sPrimeiro As String = "primeiro " & New String("x"c, 151)
 
         NaTela(Sub()
-                   vlib.SimulaSMS(1, "primeiro")
+                   vlib.SimulaSMS(1, sPrimeiro)
                    vlib.SimulaSMS(1, "segundo")
                    vlib.SimulaSMS(1, "terceiro")
                    C("btnListaSMS").PerformClick()
                End Sub)
         Assert.True(EsperaLog("(Porta 1) - (OnGSMReturnOK) - GSMGetIndexListSMS1,2,3"))
         Clique("btnLerSMS")
-        Assert.True(EsperaLog("(Porta 1) - (OnGSMSMSReceived) - GSMSMS - primeiro"))
+        Assert.True(EsperaLog("(Porta 1) - (OnGSMSMSReceived) - GSMSMS - " & sPrimeiro & vbNewLine))
 
         NaTela(Sub()
                    ' O índice 1 já foi lido e apagado

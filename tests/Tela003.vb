@@ -15,17 +15,23 @@ Public Class Tela003
     End Property
 
     ''' <summary>
-    ''' Desmarca a monitoração e grava na porta em uso até parar.
+    ''' Grava na porta em uso, monitorada como a tela abre, até parar.
     ''' </summary>
-    Private Function GravaSemMonitorar() As String
+    Private Function Grava() As String
         Dim sArquivo As String = IO.Path.GetTempFileName()
         NaTela(Sub()
-                   Clica(C("ckMonitorarAudio"))
                    C("txtArquivoDeAudio").Text = sArquivo
                    C("btnGravar").PerformClick()
                End Sub)
         Assert.True(EsperaLog("(OnRecordStart) -> Gravando no Arquivo " & sArquivo))
         Return sArquivo
+    End Function
+
+    ''' <summary>
+    ''' O buffer de entrada da porta no substituto está ligado?
+    ''' </summary>
+    Private Function BufferLigado(ByVal nPorta As Integer) As Boolean
+        Return NaTela(Function() CBool(Membro(CType(Membro(vlib, "portas"), IList)(nPorta - 1), "BufferEntrada")))
     End Function
 
     <Fact>
@@ -127,7 +133,7 @@ Public Class Tela003
         Assert.True(EsperaLog("(OnPlayStop) -> Mensagem Interrompida Manualmente"))
         Assert.Equal("4", Ajuste("SetPlayFormat", 1))
 
-        Dim sGravar As String = GravaSemMonitorar()
+        Dim sGravar As String = Grava()
         Assert.True(EsperaLog("(Porta 1) - (OnRecording) -> Gravando 1 segundos"))
         Assert.Equal("4", Ajuste("SetRecordFormat", 1))
         Assert.Equal("4", Ajuste("SetRecordGain", 1))
@@ -245,8 +251,7 @@ Public Class Tela003
     <Fact>
     Public Sub Canal_LevaAGravacaoEMonitoraSoQuandoMarcada()
         Abre()
-        Dim sArquivo As String = GravaSemMonitorar()
-        NaTela(Sub() Clica(C("ckMonitorarAudio")))
+        Dim sArquivo As String = Grava()
 
         ' Marcada: a gravação da porta 1 para e a monitoração e o buffer vão para a porta 2
         Canal(2)
@@ -255,9 +260,9 @@ Public Class Tela003
                    Assert.False(vlib.IsRecording(1))
                    Assert.Equal("0", vlib.Ajuste("AudioMonitor", 1))
                    Assert.Equal("1", vlib.Ajuste("AudioMonitor", 2))
-                   Assert.Equal(0S, vlib.EnableInputBuffer(1, 0))
-                   Assert.Equal(Axvoicerlib.VL_NAO_SUPORTADO, vlib.EnableInputBuffer(2, 0))
                End Sub)
+        Assert.False(BufferLigado(1))
+        Assert.True(BufferLigado(2))
         Assert.DoesNotContain("Erro", Log())
 
         ' Desmarcada: nada vai para a porta 3
@@ -312,18 +317,20 @@ Public Class Tela003
     End Sub
 
     <Theory>
-    <InlineData(True, Axvoicerlib.VL_NAO_SUPORTADO)>
-    <InlineData(False, Axvoicerlib.VL_SUCESSO)>
-    Public Sub FimDaGravacao_MantemOBufferSoMonitorando(ByVal bMonitora As Boolean, ByVal nBufferDepois As Short)
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub FimDaGravacao_MantemOBufferSoMonitorando(ByVal bMonitora As Boolean)
         Abre()
-        Dim sArquivo As String = GravaSemMonitorar()
-        If bMonitora Then NaTela(Sub() Clica(C("ckMonitorarAudio")))
+        Dim sArquivo As String = Grava()
+        ' Desmarcar durante a gravação não desliga nada
+        If Not bMonitora Then NaTela(Sub() Clica(C("ckMonitorarAudio")))
 
         Clique("btnPararGravacao")
         Assert.True(EsperaLog("(OnRecordStop) -> Gravação Interrompida"))
 
-        ' Buffer ainda ligado: ligá-lo de novo responde 1283
-        Assert.Equal(nBufferDepois, NaTela(Function() vlib.EnableInputBuffer(1, 0)))
+        Assert.Equal(bMonitora, BufferLigado(1))
+        Assert.Equal("1", Ajuste("AudioMonitor", 1))
+        Assert.DoesNotContain("Erro", Log())
         IO.File.Delete(sArquivo)
     End Sub
 

@@ -177,13 +177,13 @@ Public Class Axvoicerlib
     End Function
 
     ''' <summary>
-    ''' Escreve um texto ANSI terminado em zero no buffer do chamador, cortado para caber nos 100
-    ''' bytes do menor deles.
+    ''' Escreve um texto ANSI terminado em zero no buffer do chamador, cortado para caber nos seus
+    ''' bytes: 100 para versões e códigos de retorno, 300 para os textos GSM.
     ''' </summary>
-    Private Shared Sub EscreveTexto(ByVal buffer As IntPtr, ByVal sTexto As String)
+    Private Shared Sub EscreveTexto(ByVal buffer As IntPtr, ByVal sTexto As String, Optional ByVal nBytes As Integer = 100)
         Dim pAnsi As IntPtr = Marshal.StringToHGlobalAnsi(sTexto)
         Dim nTamanho As Integer = 0
-        While nTamanho < 99 AndAlso Marshal.ReadByte(pAnsi, nTamanho) <> 0
+        While nTamanho < nBytes - 1 AndAlso Marshal.ReadByte(pAnsi, nTamanho) <> 0
             nTamanho += 1
         End While
         Dim bytes(nTamanho) As Byte
@@ -579,13 +579,7 @@ Public Class Axvoicerlib
 
     Public Function EnableInputBuffer(ByVal nPorta As Short, ByVal nModo As Short) As Short
         Dim nRet As Short = VerificaPorta(nPorta)
-        If nRet = VL_SUCESSO Then
-            If P(nPorta).BufferEntrada Then
-                nRet = VL_NAO_SUPORTADO
-            Else
-                P(nPorta).BufferEntrada = True
-            End If
-        End If
+        If nRet = VL_SUCESSO Then P(nPorta).BufferEntrada = True
         Return Responde("EnableInputBuffer", nRet, nPorta, nModo)
     End Function
 
@@ -882,7 +876,7 @@ Public Class Axvoicerlib
 
     Private Function EscreveGSM(ByVal sNome As String, ByVal nPorta As Short, ByVal buffer As IntPtr, ByVal texto As Func(Of Porta, String)) As Short
         Dim nRet As Short = VerificaPorta(nPorta)
-        If nRet = VL_SUCESSO Then EscreveTexto(buffer, texto(P(nPorta)))
+        If nRet = VL_SUCESSO Then EscreveTexto(buffer, texto(P(nPorta)), 300)
         Return Responde(sNome, nRet, nPorta, buffer)
     End Function
 #End Region
