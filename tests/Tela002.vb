@@ -309,10 +309,9 @@ Public Class Tela002
     End Sub
 
     <Theory>
-    <InlineData(1, Nothing, Nothing)>
-    <InlineData(2, "2", Nothing)>
-    <InlineData(3, "3", "0")>
-    <InlineData(5, "5", Nothing)>
+    <InlineData(1, "2", Nothing)>
+    <InlineData(3, "4", Nothing)>
+    <InlineData(5, "3", "1")>
     Public Sub Formato_DoIndiceParaOCodigo(ByVal nIndice As Integer, ByVal sFormato As String, ByVal sModoGSM As String)
         Abre()
 

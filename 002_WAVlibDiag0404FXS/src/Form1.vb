@@ -211,12 +211,12 @@ Public Class Form1
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 2
+            Case 1
                 nRet = vlib.SetPlayFormat(nPortaEmUso, 2)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 3
+            Case 2
                 ' SetGSMMode takes no port argument. It is called before the format that uses it
                 ' is set on nPortaEmUso.
                 vlib.SetGSMMode(0)
@@ -224,17 +224,17 @@ Public Class Form1
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 4
+            Case 3
                 nRet = vlib.SetPlayFormat(nPortaEmUso, 4)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 5
+            Case 4
                 nRet = vlib.SetPlayFormat(nPortaEmUso, 5)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 6
+            Case 5
                 vlib.SetGSMMode(1)
                 nRet = vlib.SetPlayFormat(nPortaEmUso, 3)
                 If nRet <> 0 Then
@@ -971,7 +971,7 @@ Public Class Form1
         'atribui o formato de audio para gravar o arquivo
         Dim nRet As Short
 
-        ' The mapping here mirrors the play path. Index 1 and -1 leave the record format
+        ' The mapping here mirrors the play path. Index -1 leaves the record format
         ' unchanged.
         Select Case cbFormatoAudio.SelectedIndex
             Case 0
@@ -979,31 +979,31 @@ Public Class Form1
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 2
+            Case 1
                 nRet = vlib.SetRecordFormat(nPortaEmUso, 2)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
 
-            Case 3
+            Case 2
                 vlib.SetGSMMode(0)
                 nRet = vlib.SetRecordFormat(nPortaEmUso, 3)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
-            Case 4
+            Case 3
                 nRet = vlib.SetRecordFormat(nPortaEmUso, 4)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
 
-            Case 5
+            Case 4
                 nRet = vlib.SetRecordFormat(nPortaEmUso, 5)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "Erro ao setar formato de reprodução.nRet " & nRet)
                 End If
 
-            Case 6
+            Case 5
                 vlib.SetGSMMode(1)
                 nRet = vlib.SetRecordFormat(nPortaEmUso, 3)
                 If nRet <> 0 Then
