@@ -168,13 +168,10 @@ Public Class Tela002
                    C("rbONDetPulso").PerformClick()
                    Assert.Equal("5", vlib.Ajuste("EnablePulseDetection", 8))
                    C("txtSensibilidadePulso").Value = 7
-                   Clica(C("txtSensibilidadePulso"))
                    Assert.Equal("7", vlib.Ajuste("EnablePulseDetection", 8))
                    C("txtLimiarSilencio").Value = -20
-                   Clica(C("txtLimiarSilencio"))
                    Assert.Equal("-20", vlib.Ajuste("SetSilenceThreshold", 8))
                    C("txtGanhoGravacao").Value = 6
-                   Clica(C("txtGanhoGravacao"))
                    Assert.Equal("6", vlib.Ajuste("SetRecordGain", 1))
                    C("btnAplicarTwist").PerformClick()
                    Assert.Equal("9, 15", vlib.Ajuste("SetTwist", 1))

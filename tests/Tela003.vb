@@ -168,13 +168,10 @@ Public Class Tela003
                    C("rbONDetPulso").PerformClick()
                    Assert.Equal("5", vlib.Ajuste("EnablePulseDetection", 8))
                    C("txtSensPulso").Value = 7
-                   Clica(C("txtSensPulso"))
                    Assert.Equal("7", vlib.Ajuste("EnablePulseDetection", 8))
                    C("txtLimiarSilencio").Value = -20
-                   Clica(C("txtLimiarSilencio"))
                    Assert.Equal("-20", vlib.Ajuste("SetSilenceThreshold", 8))
                    C("txtGanhoGravacao").Value = 6
-                   Clica(C("txtGanhoGravacao"))
                    Assert.Equal("6", vlib.Ajuste("SetRecordGain", 1))
                    C("btnAplicar").PerformClick()
                    Assert.Equal("9, 15", vlib.Ajuste("SetTwist", 1))

@@ -902,16 +902,18 @@ Public Class Form1
     End Sub
 
     'Botão que modifica a frequência de supervisão de linha
-    Private Sub txtSensibilidadePulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensibilidadePulso.Click
+    Private Sub txtSensibilidadePulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensibilidadePulso.ValueChanged
         Dim i As Integer
         Dim nRet As Short
         Dim nPort As Short
 
+        ' O designer ajusta o Value enquanto a tela ainda está sendo criada
+        If Not IsHandleCreated Then Exit Sub
+
         If vlib.DriverEnabled Then
             For i = nCanalInicial To nCanalFinal
-                ' The text goes in without CInt and relies on implicit conversion to reach the
-                ' same value as the ON handler.
-                nRet = vlib.EnablePulseDetection(i, txtSensibilidadePulso.Text)
+                ' Value, não Text: no ValueChanged o Text ainda traz o valor anterior
+                nRet = vlib.EnablePulseDetection(i, txtSensibilidadePulso.Value)
                 If nRet <> 0 Then
                     nPort = CShort(i)
                     MostraStatus(nPort, "Erro ao modificar a frequência de supervisão.nRet " & nRet)
@@ -1038,14 +1040,17 @@ Public Class Form1
     End Sub
 
     'Botão que altera o limiar para detecção de silêncio
-    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.Click
+    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
         Dim i As Integer
         Dim nRet As Short
         Dim nTemp As Short
 
+        ' O designer ajusta o Value enquanto a tela ainda está sendo criada
+        If Not IsHandleCreated Then Exit Sub
+
         ' Unlike the gain box, this does not check DriverEnabled before calling into the library.
         For i = nCanalInicial To nCanalFinal
-            nRet = vlib.SetSilenceThreshold(i, CInt(txtLimiarSilencio.Text))
+            nRet = vlib.SetSilenceThreshold(i, CInt(txtLimiarSilencio.Value))
             If nRet Then
                 nTemp = CShort(i)
                 MostraStatus(nTemp, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
@@ -1059,12 +1064,15 @@ Public Class Form1
     End Sub
 
     'Botão que altera o ganho de gravação
-    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.Click
+    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
         Dim nRet As Short
         Dim nPort As Short
 
+        ' O designer ajusta o Value enquanto a tela ainda está sendo criada
+        If Not IsHandleCreated Then Exit Sub
+
         If vlib.DriverEnabled Then
-            nRet = vlib.SetRecordGain(nPortaEmUso, CShort(txtGanhoGravacao.Text))
+            nRet = vlib.SetRecordGain(nPortaEmUso, CShort(txtGanhoGravacao.Value))
             If nRet <> 0 Then
                 MostraStatus(nPortaEmUso, "Erro ao setar 'Ganho de Gravacao'.nRet " & nRet)
                 Exit Sub

@@ -1188,7 +1188,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub txtSensPulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.Click
+    Private Sub txtSensPulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.ValueChanged
 
         '=====================================================
         '[txtSensPulso_ValueChanged]
@@ -1205,9 +1205,9 @@ Public Class Form1
 
         If (vlib.DriverEnabled) Then
             For nCont = nCanalInicial To nCanalFinal
-                ' Called on every port of the range whatever the ON/OFF selection, with the text
+                ' Called on every port of the range whatever the ON/OFF selection, with the value
                 ' converted implicitly from the control.
-                nRet = vlib.EnablePulseDetection(nCont, txtSensPulso.Text)
+                nRet = vlib.EnablePulseDetection(nCont, txtSensPulso.Value)
                 If nRet <> 0 Then
                     MostraStatus(nCont, "Erro ao alterar a sensibilidade de pulso.nRet " & nRet)
                 Else
@@ -1221,7 +1221,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.Click
+    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
 
         '=====================================================
         '[txtLimiarSilencio_ValueChanged]
@@ -1239,7 +1239,7 @@ Public Class Form1
         If (vlib.DriverEnabled) Then
             For nCont = nCanalInicial To nCanalFinal
                 ' Silently skipped while the driver is stopped.
-                nRet = vlib.SetSilenceThreshold(nCont, txtLimiarSilencio.Text)
+                nRet = vlib.SetSilenceThreshold(nCont, txtLimiarSilencio.Value)
                 If nRet <> 0 Then
                     MostraStatus(nCont, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
                 Else
@@ -1251,7 +1251,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.Click
+    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
 
         '=====================================================
         '[txtGanhoGravacao_ValueChanged]
@@ -1266,7 +1266,7 @@ Public Class Form1
         Dim nRet As Short
 
         If (vlib.DriverEnabled) Then
-            nRet = vlib.SetRecordGain(nPortaEmUso, txtGanhoGravacao.Text)
+            nRet = vlib.SetRecordGain(nPortaEmUso, txtGanhoGravacao.Value)
             If nRet <> 0 Then
                 MostraStatus(nPortaEmUso, "Erro ao setar 'Ganho de Gravacao'.nRet " & nRet)
             Else
