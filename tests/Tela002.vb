@@ -150,29 +150,15 @@ Public Class Tela002
     Public Sub Fala_OTextoNosCincoModos()
         Abre()
 
-        Clique("btnFalaDinheiro", "btnFalaData", "btnFalaCardinal", "btnFalaHora", "btnFalaNumero")
-
-        Assert.Equal("1234,56, #, 0", Ajuste("PlayCurrency", 1))
-        Assert.Equal("1234,56, d/m/y, #, 0", Ajuste("PlayDate", 1))
-        Assert.Equal("1234,56, #, 500", Ajuste("PlayCardinal", 1))
-        Assert.Equal("1234,56, #, 0", Ajuste("PlayTime", 1))
-        Assert.Equal("1234,56, #, 500", Ajuste("PlayNumber", 1))
-        Assert.True(Espera(Function() Conta("(OnPlayStop) -> Fim da Mensagem") = 5))
+        FalaNosCincoModos()
     End Sub
 
     <Fact>
     Public Sub Ajustes_PulsoLimiarGanhoTwistFSKEStockSigs()
         Abre()
 
+        AjustaPulsoLimiarGanho("txtSensibilidadePulso")
         NaTela(Sub()
-                   C("rbONDetPulso").PerformClick()
-                   Assert.Equal("5", vlib.Ajuste("EnablePulseDetection", 8))
-                   C("txtSensibilidadePulso").Value = 7
-                   Assert.Equal("7", vlib.Ajuste("EnablePulseDetection", 8))
-                   C("txtLimiarSilencio").Value = -20
-                   Assert.Equal("-20", vlib.Ajuste("SetSilenceThreshold", 8))
-                   C("txtGanhoGravacao").Value = 6
-                   Assert.Equal("6", vlib.Ajuste("SetRecordGain", 1))
                    C("btnAplicarTwist").PerformClick()
                    Assert.Equal("9, 15", vlib.Ajuste("SetTwist", 1))
 

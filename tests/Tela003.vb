@@ -147,13 +147,7 @@ Public Class Tela003
     Public Sub Fala_OTextoNosCincoModosOuAvisa()
         Abre()
 
-        Clique("btnFalaDinheiro", "btnFalaData", "btnFalaCardinal", "btnFalaHora", "btnFalaNumero")
-        Assert.Equal("1234,56, #, 0", Ajuste("PlayCurrency", 1))
-        Assert.Equal("1234,56, d/m/y, #, 0", Ajuste("PlayDate", 1))
-        Assert.Equal("1234,56, #, 500", Ajuste("PlayCardinal", 1))
-        Assert.Equal("1234,56, #, 0", Ajuste("PlayTime", 1))
-        Assert.Equal("1234,56, #, 500", Ajuste("PlayNumber", 1))
-        Assert.True(Espera(Function() Conta("(OnPlayStop) -> Fim da Mensagem") = 5))
+        FalaNosCincoModos()
 
         NaTela(Sub() C("txtReproduzir").Text = "")
         Clique("btnFalaDinheiro")
@@ -164,15 +158,8 @@ Public Class Tela003
     Public Sub Ajustes_PulsoLimiarGanhoTwistFSKStockSigsEMonitoracao()
         Abre()
 
+        AjustaPulsoLimiarGanho("txtSensPulso")
         NaTela(Sub()
-                   C("rbONDetPulso").PerformClick()
-                   Assert.Equal("5", vlib.Ajuste("EnablePulseDetection", 8))
-                   C("txtSensPulso").Value = 7
-                   Assert.Equal("7", vlib.Ajuste("EnablePulseDetection", 8))
-                   C("txtLimiarSilencio").Value = -20
-                   Assert.Equal("-20", vlib.Ajuste("SetSilenceThreshold", 8))
-                   C("txtGanhoGravacao").Value = 6
-                   Assert.Equal("6", vlib.Ajuste("SetRecordGain", 1))
                    C("btnAplicar").PerformClick()
                    Assert.Equal("9, 15", vlib.Ajuste("SetTwist", 1))
                    Clica(C("chkHabilitaFSK"))

@@ -34,6 +34,35 @@ Public MustInherit Class TelaAnalogica
     End Sub
 
     ''' <summary>
+    ''' Clica nos cinco botões de fala e confere o que cada um manda falar na porta 1.
+    ''' </summary>
+    Protected Sub FalaNosCincoModos()
+        Clique("btnFalaDinheiro", "btnFalaData", "btnFalaCardinal", "btnFalaHora", "btnFalaNumero")
+        Assert.Equal("1234,56, #, 0", Ajuste("PlayCurrency", 1))
+        Assert.Equal("1234,56, d/m/y, #, 0", Ajuste("PlayDate", 1))
+        Assert.Equal("1234,56, #, 500", Ajuste("PlayCardinal", 1))
+        Assert.Equal("1234,56, #, 0", Ajuste("PlayTime", 1))
+        Assert.Equal("1234,56, #, 500", Ajuste("PlayNumber", 1))
+        Assert.True(Espera(Function() Conta("(OnPlayStop) -> Fim da Mensagem") = 5))
+    End Sub
+
+    ''' <summary>
+    ''' Liga a detecção de pulso e muda as caixas de ajuste como as setas fazem; cada valor chega à placa.
+    ''' </summary>
+    Protected Sub AjustaPulsoLimiarGanho(ByVal sSensibilidade As String)
+        NaTela(Sub()
+                   C("rbONDetPulso").PerformClick()
+                   Assert.Equal("5", vlib.Ajuste("EnablePulseDetection", 8))
+                   C(sSensibilidade).Value = 7
+                   Assert.Equal("7", vlib.Ajuste("EnablePulseDetection", 8))
+                   C("txtLimiarSilencio").Value = -20
+                   Assert.Equal("-20", vlib.Ajuste("SetSilenceThreshold", 8))
+                   C("txtGanhoGravacao").Value = 6
+                   Assert.Equal("6", vlib.Ajuste("SetRecordGain", 1))
+               End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Fechar com o driver rodando abre uma caixa e não fecha; depois de Finaliza Driver, fecha.
     ''' </summary>
     Protected Sub FechaSoComODriverParado()
