@@ -154,6 +154,8 @@ Public Class Tela001
                    C("btnListaSMS").PerformClick()
                End Sub)
         Assert.True(EsperaLog("(Porta 1) - (OnGSMReturnOK) - GSMGetIndexListSMS1,2,3"))
+        ' A lista vem no OnGSMReturnOK; o botão não tem lista para mostrar
+        Assert.Contains("(Porta 1) - GSMListSMS - " & vbNewLine, Log())
         Clique("btnLerSMS")
         Assert.True(EsperaLog("(Porta 1) - (OnGSMSMSReceived) - GSMSMS - " & sPrimeiro & vbNewLine))
 
@@ -190,6 +192,11 @@ Public Class Tela001
         Next
         Assert.Contains("(Porta 2) - (OnGSMError) - State 3", Log())
         Assert.Contains("(Porta 3) - (OnGSMTimeout) - State 4", Log())
+
+        ' A biblioteca finalizada antes da resposta: o erro vai ao log e a caixa fica como estava
+        Clique("btnSignal", "btnFinalizaVoicerlib")
+        Assert.True(EsperaLog("(Porta 1) - (OnGSMSignalQuality) - Biblioteca não inicializada"))
+        Assert.Equal("-51", NaTela(Function() C("txtSignal").Text))
     End Sub
 
     <Fact>

@@ -307,15 +307,16 @@ Public Class Form1
         pRet = Marshal.AllocHGlobal(300)
 
         Ret = vlib.GSMGetSignalQuality(e.port, pRet)
-        strRet = Marshal.PtrToStringAnsi(pRet)
+        ' Com erro o buffer não foi escrito
+        If (Ret = 0) Then strRet = Marshal.PtrToStringAnsi(pRet)
 
         If (Ret <> 0) Then
             MostraRetornoGSM(e.port, Ret, "(OnGSMSignalQuality)")
         End If
 
         ' Converts the reported value into dBm with -113 + 2 × value. For example, 15 gives -113 +
-        ' 30 = -83 dBm.
-        txtSignal.Text = -113 + 2 * CInt(strRet)
+        ' 30 = -83 dBm. Without a number the box keeps what it had.
+        If IsNumeric(strRet) Then txtSignal.Text = -113 + 2 * CInt(strRet)
 
         Marshal.FreeHGlobal(pRet)
     End Sub
@@ -719,13 +720,18 @@ Public Class Form1
         Dim pList As IntPtr
 
         pList = Marshal.AllocHGlobal(300)
+        ' GSMListSMS não escreve no buffer: a lista vem no OnGSMReturnOK
+        Marshal.WriteByte(pList, 0)
 
         If (nFlagReady(CShort(txtPorta.Text)) = 0) Then
             MostraStatus(txtPorta.Text, "(btnListaSMS_Click) - Evento OnGSMReady nao OK para a porta especificada")
+            Marshal.FreeHGlobal(pList)
             Exit Sub
         End If
 
         Ret = vlib.GSMListSMS(txtPorta.Text, 4) 'Lista Indices de SMS armazenados na placa
+
+        strList = Marshal.PtrToStringAnsi(pList)
 
         If (Ret <> 0) Then
             MostraRetorno(txtPorta.Text, Ret, "GSMListSMS")
