@@ -73,8 +73,12 @@ Public Class Tela002
         Abre()
         Canal(5)
 
-        Clique("btnIniciaRing")
-        Assert.Equal("A1122223333C, 20, 1", Ajuste("Dial", 5))
+        ' O ring só depois do fim da Bina, no OnAfterDial
+        NaTela(Sub()
+                   C("btnIniciaRing").PerformClick()
+                   Assert.Equal("A1122223333C, 20, 1", vlib.Ajuste("Dial", 5))
+                   Assert.Null(vlib.Ajuste("SetRing", 5))
+               End Sub)
         Assert.True(EsperaLog("(Porta 5) - (OnAfterDial) -> Iniciou ring com sucesso!"))
         Assert.Equal("1, 1", Ajuste("SetRing", 5))
 
@@ -211,6 +215,7 @@ Public Class Tela002
     <InlineData(PLACAS_FX, 1, 8, "Primeiro Canal da Placa VB0404FX = 1")>
     <InlineData("16904:8:3;19480:4:5", 9, 12, "Primeiro Canal da Placa VB0404FX = 9")>
     <InlineData("16904:8:3", 1, 8, "")>
+    <InlineData("22032:4:2;19480:60:5", 1, 64, "Primeiro Canal da Placa VB0404FX = 1")>
     Public Sub FaixaDeCanais_PelasPortasFX(ByVal sPlacas As String, ByVal nPrimeiro As Integer, ByVal nUltimo As Integer, ByVal sPrimeiro As String)
         Abre(sPlacas)
 

@@ -6,10 +6,10 @@ Public Class Form1
     Public nCanal(81) As Integer
     Public nContaRing(81) As Integer
     ''' <summary>
-    ''' Indexed directly by port number. VB bounds make 0..50 valid here, against 0..81 for the two
-    ''' arrays above.
+    ''' Indexed directly by port number. VB bounds make 0..81 valid here, as for the two arrays
+    ''' above.
     ''' </summary>
-    Public nRinging(50) As Integer
+    Public nRinging(81) As Integer
 
     'Função que Customiza a tela para a utilização do VB0404FX-PCI
     Public Function HabilitaTelaStartVoicerLib() As Integer
@@ -108,21 +108,23 @@ Public Class Form1
 
             If txtBinaDTMF.Text <> "" Then
                 ' The caller ID digits are wrapped between "A" and "C" and sent as a dial. When
-                ' the port reports interface 5, OnAfterDial calls SetRing again once the sending
-                ' ends.
+                ' the port reports interface 5, OnAfterDial calls SetRing once the sending ends.
                 nRet = vlib.Dial(nPortaEmUso, "A" & txtBinaDTMF.Text & "C", 20, 1)
                 If nRet <> 0 Then
                     MostraStatus(nPortaEmUso, "(btnIniciaRing_Click) - Erro ao executar Dial.nRet " & nRet)
                 End If
             End If
 
-            nRet = vlib.SetRing(nPortaEmUso, 1, 1)
+            ' On an FXS port, the caller ID that went out is followed by the ring of OnAfterDial.
+            If txtBinaDTMF.Text = "" Or nRet <> 0 Or vlib.GetPortInterface(nPortaEmUso) <> 5 Then
+                nRet = vlib.SetRing(nPortaEmUso, 1, 1)
+            End If
             If nRet <> 0 Then
                 MostraStatus(nPortaEmUso, "(btnIniciaRing_Click) - Erro ao iniciar ring.nRet " & nRet)
             Else
                 MostraStatus(nPortaEmUso, "(btnIniciaRing_Click) - Iniciou ring com sucesso!")
                 ' Marks the port so that the next OnLineReady knows the handset was lifted during
-                ' a ring. OnAfterDial starts rings without setting this flag.
+                ' a ring. With caller ID, the ring that OnAfterDial starts relies on this flag too.
                 nRinging(nPortaEmUso) = 1
             End If
         Else
@@ -1032,6 +1034,8 @@ Public Class Form1
         nRet = vlib.RecordFile(nPortaEmUso, txtArquivoAudio.Text, txtDigTerminador.Text)
         If nRet Then
             MostraStatus(nPortaEmUso, "Erro ao inicializar a gravação.nRet " & nRet)
+            ' Sem gravação não vem OnRecordStop para liberar o buffer
+            vlib.DisableInputBuffer(nPortaEmUso)
         Else
             MostraStatus(nPortaEmUso, "Gravação inicializada com sucesso!")
         End If
