@@ -330,8 +330,8 @@ Public Class Form1
         Dim iCont As Short
 
         ' The screen is reset while the driver is still running. Clearing the pulse radio buttons
-        ' raises their CheckedChanged handlers, which call EnablePulseDetection or
-        ' DisablePulseDetection over nCanalInicial to nCanalFinal.
+        ' raises their CheckedChanged handlers; the OFF one calls DisablePulseDetection over
+        ' nCanalInicial to nCanalFinal.
         DesabilitaTelaShutDown()
 
         'Desliga e deleta a supervisão de linha
@@ -656,12 +656,14 @@ Public Class Form1
 
     ''' <summary>
     ''' CheckedChanged fires on both check and uncheck. This handler therefore also runs when the ON
-    ''' button loses its check, and it does not test DriverEnabled.
+    ''' button loses its check, and then leaves at once. It does not test DriverEnabled.
     ''' </summary>
     Private Sub OnDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
 
         Dim nRet As Short
         Dim nCont As Short
+
+        If Not rbONDetPulso.Checked Then Exit Sub
 
         For nCont = nCanalInicial To nCanalFinal
 
