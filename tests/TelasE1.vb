@@ -88,6 +88,19 @@ Public Class TelasE1
     End Sub
 
     <Theory, InlineData("004"), InlineData("005")>
+    Public Sub Inicio_PlacaDeTipoDesconhecido_EntradaVaziaComUmSpan(ByVal sPrograma As String)
+        Mostra(sPrograma, "16904:8:3;17984:60:1")
+
+        Assert.True(Espera(Function() C("tbPrincipal").TabPages.Count = 3))
+        NaTela(Sub()
+                   Assert.Equal({"", "(2)VB6060PCI"}, Itens(C("cbPlaca")))
+                   Assert.Equal({"1"}, Itens(C("cbSpan")))
+                   C("cbPlaca").SelectedIndex = 1
+                   Assert.Equal({"1", "2"}, Itens(C("cbSpan")))
+               End Sub)
+    End Sub
+
+    <Theory, InlineData("004"), InlineData("005")>
     Public Sub PlacaESpan_SeguemAEscolha(ByVal sPrograma As String)
         Abre(sPrograma, nPlaca:=2)
         NaTela(Sub()
@@ -136,6 +149,14 @@ Public Class TelasE1
         ' Cinco segundos depois a placa responde que os alarmes estão baixados.
         Assert.True(Espera(Function() C("lblAplicarConf").Text = "" AndAlso EstadoAlarme(1, 1, 2) = 0, 8000))
         Assert.True(Espera(Function() C("spAlarme").FillColor = Color.GreenYellow))
+
+        ' Sem a caixa marcada, o CRC4 é desligado nas duas placas
+        NaTela(Sub()
+                   C("ckHabilitaCRC4").Checked = False
+                   C("btnAplicarConfiguracoes").PerformClick()
+                   Assert.Equal("2, 0", vlib.Ajuste("SetE1CRC4Option2", 1))
+                   Assert.Equal("1, 0", vlib.Ajuste("SetE1CRC4Option1", 2))
+               End Sub)
     End Sub
 
     <Theory, InlineData("004"), InlineData("005")>
@@ -177,6 +198,10 @@ Public Class TelasE1
         Alarme(1, 1, 1, 0)
         Alarme(1, 2, 1, 1)
         NaTela(Sub() Assert.Equal(Color.Black, C("lblRSLIP").ForeColor))
+
+        ' O resumo é o do span mostrado, não o do span do evento.
+        Alarme(1, 2, 2, 1)
+        NaTela(Sub() Assert.Equal(Color.GreenYellow, C("spAlarme").FillColor))
     End Sub
 
     <Theory, InlineData("004"), InlineData("005")>
@@ -335,6 +360,20 @@ Public Class TelasE1
         Assert.Equal(1, Log().Split({"Ring..."}, StringSplitOptions.None).Length - 1)
         Assert.DoesNotContain("Gravando...", Log())
         Assert.DoesNotContain("Finalizou", Log())
+
+        ' Com a caixa do canal vazia, cada evento passa pela tela até o fim: o tratador de depois
+        ' do dela também o recebe.
+        Dim nRecebidos As Integer = 0
+        NaTela(Sub()
+                   AddHandler vlib.OnRingDetected, Sub(s, e) nRecebidos += 1
+                   AddHandler vlib.OnRecording, Sub(s, e) nRecebidos += 1
+                   AddHandler vlib.OnPlayStop, Sub(s, e) nRecebidos += 1
+                   C("txtCanal").Text = ""
+                   vlib.Simula(New _DvoicerlibEvents_OnRingDetectedEvent(3))
+                   vlib.Simula(New _DvoicerlibEvents_OnRecordingEvent(3, 1))
+                   vlib.Simula(New _DvoicerlibEvents_OnPlayStopEvent(3, 0))
+               End Sub)
+        Assert.True(Espera(Function() nRecebidos = 3))
     End Sub
 
     <Theory, InlineData("004"), InlineData("005")>

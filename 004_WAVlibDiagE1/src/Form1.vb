@@ -56,8 +56,9 @@ Public Class Form1
         cbSpan.Items.Add("1")
         Dim nTamanho As Integer = sPlaca.Length
         ' Drops the "(n)" prefix that InicializaPlacas puts before the model, so "(1)VB6060PCI"
-        ' becomes "VB6060PCI". Only the two VB6060 models get a second span.
-        Dim sModelo As String = sPlaca.Substring(3, nTamanho - 3)
+        ' becomes "VB6060PCI" and the empty entry of an unknown card stays empty. Only the two
+        ' VB6060 models get a second span.
+        Dim sModelo As String = sPlaca.Substring(sPlaca.IndexOf(")") + 1)
         If sModelo = "VB6060PCI" Or sModelo = "VB6060PCIe" Then
             cbSpan.Items.Add("2")
         End If
@@ -181,6 +182,7 @@ Public Class Form1
             lblDescricaoErro.ForeColor = Color.Red
             MostraRetornoStartVoicerlib(0, nRetorno, "Erro ao inicializar a VoicerLib")
             ' The extra tabs stay removed, so only the start tab with the error text remains.
+            Marshal.FreeHGlobal(pCardInfo)
             Return 0
         Else
             MostraRetornoStartVoicerlib(0, nRetorno, "Inicializou a Voicerlib")
@@ -284,6 +286,7 @@ Public Class Form1
                 vlib.GetCardInfo(nCard, pCardInfo)
                 sInfo(nCard) = Marshal.PtrToStringAnsi(pCardInfo)
             Next
+            Marshal.FreeHGlobal(pCardInfo)
 
             'Atualiza memCardInfo
             memCardInfo.Text = sInfo(nPlacaCorrente)
@@ -410,9 +413,12 @@ Public Class Form1
                     If ckHabilitaCRC4.Checked Then
                         vlib.SetE1CRC4Option(i, 1, 1)
                         vlib.SetE1CRC4Option(i, 2, 1)
+                    Else
+                        vlib.SetE1CRC4Option(i, 1, 0)
+                        vlib.SetE1CRC4Option(i, 2, 0)
                     End If
                 ElseIf (vlib.GetCardPortsCount(i) = 30) Then
-                    vlib.SetE1CRC4Option(i, 1, 1)
+                    vlib.SetE1CRC4Option(i, 1, IIf(ckHabilitaCRC4.Checked, 1, 0))
                 End If
 
                 ' A failed call is only logged and the loop goes on. An empty field stops the
@@ -610,13 +616,13 @@ Public Class Form1
                 End If
         End Select
 
-        ' The overall indicator is computed from the span that sent the event.
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_SYNC_state
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_MFSYNC_state
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_CRC4_state
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_AIS16S_state
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_AISS_state
-        nAlarmeSoma += rcStructAlarm(e.card, e.e1Id).ALARM_RAIS_state
+        ' The overall indicator is computed from the span on screen, as in AtualizaAlarme.
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_SYNC_state
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_MFSYNC_state
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_CRC4_state
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AIS16S_state
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AISS_state
+        nAlarmeSoma += rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_RAIS_state
 
         If nAlarmeSoma <> 0 Then
             spAlarme.FillColor = Color.Red
@@ -790,13 +796,14 @@ Public Class Form1
 
                         End If
 
-                        ' The input buffer enabled above is disabled only by
-                        ' btnPararGravacao_Click, and only while IsRecording is true.
+                        ' The input buffer enabled above is disabled by btnPararGravacao_Click
+                        ' while IsRecording is true, or just below when RecordFile fails.
                         nRetorno = vlib.RecordFile(nPort, txtCaminhoArquivo.Text, "")
 
                         If nRetorno <> 0 Then
 
                             MostraStatus(nPort, nRetorno, "Erro ao gravar arquivo")
+                            vlib.DisableInputBuffer(nPort)
 
                         Else
 
@@ -1160,22 +1167,23 @@ Public Class Form1
     Private Sub vlib_OnPlayStop(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnPlayStopEvent) Handles vlib.OnPlayStop
         ' The absolute port is recomputed from the channel box each time an event arrives. Only
         ' events for the channel shown now are logged, even if the operation was started on
-        ' another one. Channels are 1-based per span, and each later span adds MAXSPAM * 15 = 30.
+        ' another one, and none while the box is empty. Channels are 1-based per span, and each
+        ' later span adds MAXSPAM * 15 = 30.
         ' For example, channel 5 on span 2 becomes 5 + 2 * 15 * 1 = 35 before
         ' GetAbsolutePortNumber turns it into a port.
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Finalizou a reprodução do arquivo")
         End If
     End Sub
 
     Private Sub vlib_OnRecording(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRecordingEvent) Handles vlib.OnRecording
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Gravando...")
         End If
     End Sub
 
     Private Sub vlib_OnRingDetected(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRingDetectedEvent) Handles vlib.OnRingDetected
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Ring...")
         End If
     End Sub

@@ -75,9 +75,9 @@ Public Class Form1
         cbSpan.Items.Add("1")
 
         i = sModelo.Length
-        ' This strips a fixed three-character prefix, so "(2)VB6060PCI" becomes "VB6060PCI". It
-        ' holds only for card numbers of one digit, and for items at least three characters long.
-        sPlaca = sModelo.Substring(3, i - 3)
+        ' This strips the "(n)" prefix, so "(2)VB6060PCI" becomes "VB6060PCI", and the empty item
+        ' of an unknown card stays empty.
+        sPlaca = sModelo.Substring(sModelo.IndexOf(")") + 1)
 
         If (sPlaca = "VB6060PCI") Or (sPlaca = "VB6060PCIe") Then
             cbSpan.Items.Add("2")
@@ -310,6 +310,8 @@ Public Class Form1
             cbFormatoDeAudio.SelectedIndex = 0
 
         End If
+
+        Marshal.FreeHGlobal(nPointer_sInfo)
     End Sub
 
     ''' <summary>
@@ -419,17 +421,19 @@ Public Class Form1
                     End If
                 End If
 
-                ' A 60-port card has CRC4 set on both spans only when the box is checked. A
-                ' 30-port card always gets CRC4, whatever the box says. No call here passes 0, so
-                ' unchecking the box turns nothing off.
+                ' CRC4 follows the box: on both spans of a 60-port card, on the one span of a
+                ' 30-port card.
                 If vlib.GetCardPortsCount(i) = 60 Then
                     If ckHabilitaCRC4.Checked = True Then
                         vlib.SetE1CRC4Option(i, 1, 1)
                         vlib.SetE1CRC4Option(i, 2, 1)
+                    Else
+                        vlib.SetE1CRC4Option(i, 1, 0)
+                        vlib.SetE1CRC4Option(i, 2, 0)
                     End If
 
                 ElseIf vlib.GetCardPortsCount(i) = 30 Then
-                    vlib.SetE1CRC4Option(i, 1, 1)
+                    vlib.SetE1CRC4Option(i, 1, IIf(ckHabilitaCRC4.Checked, 1, 0))
                 End If
 
 
@@ -644,9 +648,9 @@ Public Class Form1
                 End If
         End Select
 
-        ' RSLIP and LOSS are left out of the summary. LOSS has its own indicator, spLoss. For
-        ' example, RAIS = 1 and SYNC = 1 give 2, which shows red.
-        nQtdeAlarme = rcStructAlarm(e.card, e.e1Id).ALARM_SYNC_state + rcStructAlarm(e.card, e.e1Id).ALARM_MFSYNC_state + rcStructAlarm(e.card, e.e1Id).ALARM_CRC4_state + rcStructAlarm(e.card, e.e1Id).ALARM_AIS16S_state + rcStructAlarm(e.card, e.e1Id).ALARM_AISS_state + rcStructAlarm(e.card, e.e1Id).ALARM_RAIS_state
+        ' The summary is of the span on screen. RSLIP and LOSS are left out of it. LOSS has its
+        ' own indicator, spLoss. For example, RAIS = 1 and SYNC = 1 give 2, which shows red.
+        nQtdeAlarme = rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_SYNC_state + rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_MFSYNC_state + rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_CRC4_state + rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AIS16S_state + rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_AISS_state + rcStructAlarm(nPlacaCorrente, nSpanCorrente).ALARM_RAIS_state
 
         If nQtdeAlarme <> 0 Then
             spAlarme.FillColor = Color.Red
@@ -794,6 +798,7 @@ Public Class Form1
                         nRet = vlib.RecordFile(nAbsPort, txtCaminhoArquivo.Text, "")
                         If nRet <> 0 Then
                             MostraStatus(nAbsPort, nRet, "Erro ao gravar arquivo")
+                            vlib.DisableInputBuffer(nAbsPort)
                         Else
                             MostraStatus(nAbsPort, nRet, "Iniciou gravação")
                         End If
@@ -1057,7 +1062,7 @@ Public Class Form1
 
     Private Sub vlib_OnPlayStop(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnPlayStopEvent) Handles vlib.OnPlayStop
         'Mostra o status na tela
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
             MostraStatus(e.port, 0, "Finalizou a reprodução do arquivo")
         End If
 
@@ -1065,7 +1070,7 @@ Public Class Form1
 
     Private Sub vlib_OnRecording(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRecordingEvent) Handles vlib.OnRecording
         'Mostra o status na tela
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
             MostraStatus(e.port, 0, "Gravando...")
         End If
 
@@ -1073,7 +1078,7 @@ Public Class Form1
 
     Private Sub vlib_OnRingDetected(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRingDetectedEvent) Handles vlib.OnRingDetected
         'Mostra o status na tela
-        If e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CInt(txtCanal.Text) + (30 * (nSpanCorrente - 1))) Then
             MostraStatus(e.port, 0, "Ring...")
         End If
     End Sub
