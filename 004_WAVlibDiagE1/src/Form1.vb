@@ -54,7 +54,6 @@ Public Class Form1
         sPlaca = cbPlaca.SelectedItem.ToString
         cbSpan.Items.Clear()
         cbSpan.Items.Add("1")
-        Dim nTamanho As Integer = sPlaca.Length
         ' Drops the "(n)" prefix that InicializaPlacas puts before the model, so "(1)VB6060PCI"
         ' becomes "VB6060PCI" and the empty entry of an unknown card stays empty. Only the two
         ' VB6060 models get a second span.

@@ -66,7 +66,6 @@ Public Class Form1
     Public Sub AtualizaSpans()
         Dim sModelo As String
         Dim sPlaca As String
-        Dim i As Integer
 
         sModelo = cbPlaca.SelectedItem.ToString
 
@@ -74,7 +73,6 @@ Public Class Form1
 
         cbSpan.Items.Add("1")
 
-        i = sModelo.Length
         ' This strips the "(n)" prefix, so "(2)VB6060PCI" becomes "VB6060PCI", and the empty item
         ' of an unknown card stays empty.
         sPlaca = sModelo.Substring(sModelo.IndexOf(")") + 1)
