@@ -147,7 +147,7 @@ Public Class TelasE1
                End Sub)
 
         ' Cinco segundos depois a placa responde que os alarmes estão baixados.
-        Assert.True(Espera(Function() C("lblAplicarConf").Text = "" AndAlso EstadoAlarme(1, 1, 2) = 0, 8000))
+        Assert.True(Espera(Function() C("lblAplicarConf").Text = "Configurações aplicadas com sucesso!" AndAlso EstadoAlarme(1, 1, 2) = 0, 8000))
         Assert.True(Espera(Function() C("spAlarme").FillColor = Color.GreenYellow))
 
         ' Sem a caixa marcada, o CRC4 é desligado nas duas placas

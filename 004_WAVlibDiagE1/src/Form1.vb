@@ -368,6 +368,7 @@ Public Class Form1
     Private Sub btnAplicarConfiguracoes_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAplicarConfiguracoes.Click
         ' The cursor is reset on every early exit and at the end of the timer tick.
         btnAplicarConfiguracoes.Cursor = Cursors.WaitCursor
+        lblAplicarConf.Text = ""
 
         'Inicializa os contadores de alarmes para assim possibilitar a atualização
         InicializaContadoresAlarmes()
@@ -499,7 +500,7 @@ Public Class Form1
 
         ' The 5-second TmrLabel gives the board time to settle before the alarm status is read
         ' again.
-        lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..."
+        If lblAplicarConf.Text = "" Then lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..."
         'Inicializa o timer
         TmrLabel.Enabled = True
     End Sub
@@ -1189,6 +1190,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Runs once per apply, because the timer disables itself at the end.
+    ''' Success is reported only when the apply left no error on the label.
     ''' </summary>
     Private Sub TrmLabel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
         Dim i As Int16
@@ -1197,8 +1199,7 @@ Public Class Form1
         For i = 1 To nQtdePlacas
             vlib.GetAlarmStatus(i)
         Next
-        lblAplicarConf.Text = "Configurações aplicadas com sucesso!"
-        lblAplicarConf.Text = ""
+        If lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..." Then lblAplicarConf.Text = "Configurações aplicadas com sucesso!"
         btnAplicarConfiguracoes.Cursor = Cursors.Default
         TmrLabel.Enabled = False
 

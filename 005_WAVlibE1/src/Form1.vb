@@ -387,6 +387,7 @@ Public Class Form1
         Dim nRet As Integer
 
         btnAplicarConfiguracoes.Cursor = Cursors.WaitCursor
+        lblAplicarConf.Text = ""
 
         'inicializa os contadores de alarmes
         InicializaContadoresAlarmes()
@@ -514,7 +515,7 @@ Public Class Form1
             End If
         Next
 
-        lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..."
+        If lblAplicarConf.Text = "" Then lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..."
 
         ' The result is reported only after TmrLabel's 5000 ms interval.
         TmrLabel.Enabled = True
@@ -1085,7 +1086,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Runs once per Apply, because the timer disables itself on the first tick. It asks each card
-    ''' for its alarm status.
+    ''' for its alarm status, and reports success unless Apply left an error on the label.
     ''' </summary>
     Private Sub TmrLabel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
         Dim i As Integer
@@ -1095,9 +1096,7 @@ Public Class Form1
             vlib.GetAlarmStatus(i)
         Next
 
-        lblAplicarConf.Text = "Configurações aplicadas com sucesso!"
-
-        lblAplicarConf.Text = ""
+        If lblAplicarConf.Text = "Configurações sendo aplicadas, aguarde..." Then lblAplicarConf.Text = "Configurações aplicadas com sucesso!"
         btnAplicarConfiguracoes.Cursor = Cursors.Default
 
         TmrLabel.Enabled = False
