@@ -3,6 +3,14 @@
 Public Class Programas
 
     ''' <summary>
+    ''' O processo dos testes se liga ao X antes de rodar os programas: quando o último cliente sai, o
+    ''' Xvfb se reinicia e recusa por um instante a ligação seguinte.
+    ''' </summary>
+    Public Sub New()
+        Inicia()
+    End Sub
+
+    ''' <summary>
     ''' Roda o programa até a linha esperada aparecer na saída (ou 20 s), e o encerra se ainda roda.
     ''' Devolve a saída; bSaiu diz se o programa terminou sozinho.
     ''' </summary>
@@ -13,12 +21,17 @@ Public Class Programas
         info.EnvironmentVariables("VLIB_PLACAS") = sPlacas
         Dim saida As New Text.StringBuilder()
         Using programa As Process = Process.Start(info)
-            AddHandler programa.OutputDataReceived, Sub(s, e)
-                                                        SyncLock saida
-                                                            saida.AppendLine(e.Data)
-                                                        End SyncLock
-                                                    End Sub
-            programa.BeginOutputReadLine()
+            ' Uma thread lê a saída linha a linha: a leitura assíncrona do Mono às vezes perde a primeira.
+            Dim leitor As New Thread(Sub()
+                                         Dim sLida As String = programa.StandardOutput.ReadLine()
+                                         Do Until sLida Is Nothing
+                                             SyncLock saida
+                                                 saida.AppendLine(sLida)
+                                             End SyncLock
+                                             sLida = programa.StandardOutput.ReadLine()
+                                         Loop
+                                     End Sub)
+            leitor.Start()
             Dim relogio As Stopwatch = Stopwatch.StartNew()
             Do Until programa.HasExited OrElse relogio.ElapsedMilliseconds > 20000
                 SyncLock saida
@@ -28,6 +41,7 @@ Public Class Programas
             Loop
             bSaiu = programa.WaitForExit(500)
             If Not bSaiu Then programa.Kill()
+            leitor.Join()
         End Using
         SyncLock saida
             Return saida.ToString()

@@ -6,7 +6,7 @@ Public Module Tela
     Private ReadOnly pronto As New ManualResetEventSlim()
     Private mensageiro As Form
 
-    Private Sub Inicia()
+    Public Sub Inicia()
         SyncLock pronto
             If mensageiro IsNot Nothing Then Return
             ' O substituto da placa escreve cada chamada na saída padrão; nos testes, ela se cala.
