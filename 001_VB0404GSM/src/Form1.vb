@@ -1,6 +1,6 @@
 Imports System.Runtime.InteropServices
 Imports System.IO
-Imports vb0404gsm.Module1
+Imports VB0404GSM.Module1
 
 ''' <summary>
 ''' Test form for the GSM board. Each per-port action reads its port from txtPorta and runs only
