@@ -8,7 +8,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Port used by every single-port command. It is set to nCanalInicial at start and changed by
-    ''' txtCanal_Click.
+    ''' txtCanal_ValueChanged.
     ''' </summary>
     Public nPortaEmUso As Integer
     ''' <summary>
@@ -150,7 +150,7 @@ Public Class Form1
         Dim nRet As Short
         Dim iCont As Short
         Dim nTotalPortas As Short
-        Dim nCardsCount As Short
+        Dim nPlaca As Short
         Dim X As Short
 
         StrTemp = Marshal.AllocHGlobal(300)
@@ -277,11 +277,11 @@ Public Class Form1
             Next
 
             'Ajustando a frequência de supervisão global às 40ms
-            For nCardsCount = 1 To vlib.GetCardsCount()
-                If (vlib.GetCardType(nCardsCount) = 16904 Or vlib.GetCardType(nCardsCount) = 22537) Then
-                    nRet = vlib.SetCardDetections(nCardsCount, 5, CInt(txtFreqTons.Text), 0)
+            For nPlaca = 1 To vlib.GetCardsCount()
+                If (vlib.GetCardType(nPlaca) = 16904 Or vlib.GetCardType(nPlaca) = 22537) Then
+                    nRet = vlib.SetCardDetections(nPlaca, 5, CInt(txtFreqTons.Text), 0)
                     If nRet <> 0 Then
-                        MostraStatus(nCardsCount, "Erro ao modificar a frequência de supervisão.nRet " & nRet)
+                        MostraStatus(nPlaca, "Erro ao modificar a frequência de supervisão.nRet " & nRet)
                     End If
                 End If
             Next
@@ -658,7 +658,7 @@ Public Class Form1
     ''' CheckedChanged fires on both check and uncheck. This handler therefore also runs when the ON
     ''' button loses its check, and then leaves at once. It does not test DriverEnabled.
     ''' </summary>
-    Private Sub OnDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
+    Private Sub rbONDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
 
         Dim nRet As Short
         Dim nCont As Short
@@ -946,7 +946,7 @@ Public Class Form1
         'Saída  : Ninguém
         'Versão : 1.0.1
         '=====================================================
-        Dim StrSep As String = " "
+        Dim StrVersao As String = " "
         Dim StrTemp As IntPtr
         Dim nRet As Short
 
@@ -957,13 +957,13 @@ Public Class Form1
 
         ' Versão do driver
         nRet = vlib.GetLibVersion(StrTemp, 0) 'VL_LIB_DLL
-        StrSep = Marshal.PtrToStringAnsi(StrTemp)
-        MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & StrSep)
+        StrVersao = Marshal.PtrToStringAnsi(StrTemp)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & StrVersao)
 
         ' Versão do OCX 
         nRet = vlib.GetLibVersion(StrTemp, 1) 'VL_LIB_OCX
-        StrSep = Marshal.PtrToStringAnsi(StrTemp)
-        MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & StrSep)
+        StrVersao = Marshal.PtrToStringAnsi(StrTemp)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & StrVersao)
 
         Marshal.FreeHGlobal(StrTemp)
 
@@ -1122,7 +1122,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtCanal_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
+    Private Sub txtCanal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
         '=====================================================
         '[txtCanal_ValueChanged]
         '
@@ -1190,7 +1190,7 @@ Public Class Form1
 
     End Sub
 
-    Private Sub txtSensPulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.ValueChanged
+    Private Sub txtSensPulso_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensPulso.ValueChanged
 
         '=====================================================
         '[txtSensPulso_ValueChanged]
@@ -1223,7 +1223,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
+    Private Sub txtLimiarSilencio_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
 
         '=====================================================
         '[txtLimiarSilencio_ValueChanged]
@@ -1253,7 +1253,7 @@ Public Class Form1
     End Sub
 
 
-    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
+    Private Sub txtGanhoGravacao_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
 
         '=====================================================
         '[txtGanhoGravacao_ValueChanged]
