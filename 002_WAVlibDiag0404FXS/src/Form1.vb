@@ -158,7 +158,7 @@ Public Class Form1
         Dim nRet As Short
 
         ' CInt throws on empty or non-numeric text. The field starts at "150".
-        nRet = vlib.Flash(nPortaEmUso, (CInt(txtTempoFlash.Text)), 0)
+        nRet = vlib.Flash(nPortaEmUso, CInt(txtTempoFlash.Text), 0)
         If nRet <> 0 Then
             MostraStatus(nPortaEmUso, "Erro ao executar Flash.nRet " & nRet)
         Else
@@ -327,7 +327,6 @@ Public Class Form1
         Dim pAddr As IntPtr
         Dim TestString As String = ""
         Dim nNumberOfPorts As Integer
-        Dim nTemp As Integer
 
         ' This 300-byte unmanaged buffer is reused for each GetCardInfo call. PtrToStringAnsi
         ' reads up to the first NUL, so the text must end within those bytes.
@@ -342,13 +341,13 @@ Public Class Form1
         'Inicializa voicerlib
         nRet = vlib.StartVoicerLib()
         ' Testa Se a função foi executada com sucesso.
-        MostraRetorno(CShort(0), nRet, "Inicializacao da Voicerlib ")
+        MostraRetorno(0, nRet, "Inicializacao da Voicerlib ")
         'Aplicação foi inicializada
         If nRet = 0 Then
             'Desabilita algumas funcionalidades
             DesabilitaTelaShutDown()
             'CardsCount, informa a quantidade de placas detectadas pelo Driver.
-            MostraStatus(CShort(0), vlib.CardsCount & " placa(s) detectada(s)")
+            MostraStatus(0, vlib.CardsCount & " placa(s) detectada(s)")
 
             ' Widening to every port first means the range already covers nCanalInicial before the
             ' control is given its final limits.
@@ -401,25 +400,19 @@ Public Class Form1
                 'desativa o MF
                 nRet = vlib.SetDetectionType(i, 4, 0)
                 If nRet <> 0 Then
-                    nTemp = i
-                    MostraStatus(nTemp, "Erro ao desabilitar detecção de MF.nRet " & nRet)
-                    i = nTemp
+                    MostraStatus(i, "Erro ao desabilitar detecção de MF.nRet " & nRet)
                 End If
 
                 'ativa o DTMF
                 nRet = vlib.SetDetectionType(i, 1, 1)
                 If nRet <> 0 Then
-                    nTemp = i
-                    MostraStatus(nTemp, "Erro ao habilitar detecção de DTMF.nRet " & nRet)
-                    i = nTemp
+                    MostraStatus(i, "Erro ao habilitar detecção de DTMF.nRet " & nRet)
                 End If
 
                 'seta o limiar para detecção de silencio
                 nRet = vlib.SetSilenceThreshold(i, CInt(txtLimiarSilencio.Text))
                 If nRet <> 0 Then
-                    nTemp = i
-                    MostraStatus(nTemp, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
-                    i = nTemp
+                    MostraStatus(i, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
                 End If
 
                 'cria a supervisão de linha para o canal
@@ -427,20 +420,14 @@ Public Class Form1
 
                 If nRet Then
                     If nRet = 1120 Then
-                        nTemp = i
-                        MostraStatus(nTemp, "ATENCAO: O arquivo de configuraçao " & cbArquivoCP.SelectedIndex & " está desatualizado e pode causar mal funcionamento do callprogress. nRet: " & nRet)
-                        i = nTemp
+                        MostraStatus(i, "ATENCAO: O arquivo de configuraçao " & cbArquivoCP.SelectedIndex & " está desatualizado e pode causar mal funcionamento do callprogress. nRet: " & nRet)
                     Else
-                        nTemp = i
-                        MostraStatus(nTemp, "Erro ao criar supervisão de linha. nRet: " & nRet)
-                        i = nTemp
+                        MostraStatus(i, "Erro ao criar supervisão de linha. nRet: " & nRet)
                     End If
 
 
                 Else
-                    nTemp = i
-                    MostraStatus(nTemp, "Supervisão de linha 'criado' com sucesso usando " & cbArquivoCP.SelectedIndex)
-                    i = nTemp
+                    MostraStatus(i, "Supervisão de linha 'criado' com sucesso usando " & cbArquivoCP.SelectedIndex)
                 End If
             Next
 
@@ -449,9 +436,7 @@ Public Class Form1
                 'Esta função retorna várias informações da Placa do tipo string
                 vlib.GetCardInfo(n, pAddr)
                 TestString = Runtime.InteropServices.Marshal.PtrToStringAnsi(pAddr)
-                nTemp = n
-                MostraStatus(nTemp, "Info:" & TestString)
-                n = nTemp
+                MostraStatus(n, "Info:" & TestString)
             Next
 
 
@@ -467,25 +452,15 @@ Public Class Form1
                 Select Case nInterfaceStatus
                     ' Interface Digital
                     Case 1
-                        nTemp = i
-                        MostraStatus(nTemp, "(" & i & ")" & "Interface Digital")
-                        i = nTemp
+                        MostraStatus(i, "(" & i & ")" & "Interface Digital")
                     Case 2
-                        nTemp = i
-                        MostraStatus(nTemp, "(" & i & ")" & "Interface FXO")
-                        i = nTemp
+                        MostraStatus(i, "(" & i & ")" & "Interface FXO")
                     Case 3
-                        nTemp = i
-                        MostraStatus(nTemp, "(" & i & ")" & "Interface FX")
-                        i = nTemp
+                        MostraStatus(i, "(" & i & ")" & "Interface FX")
                     Case 4
-                        nTemp = i
-                        MostraStatus(nTemp, "(" & i & ")" & "Interface GSM")
-                        i = nTemp
+                        MostraStatus(i, "(" & i & ")" & "Interface GSM")
                     Case 5
-                        nTemp = i
-                        MostraStatus(nTemp, "(" & i & ")" & "Interface FXS")
-                        i = nTemp
+                        MostraStatus(i, "(" & i & ")" & "Interface FXS")
                 End Select
             Next
         End If
@@ -499,7 +474,6 @@ Public Class Form1
     Private Sub btnFinalizaDriver_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFinalizaDriver.Click
         Dim i As Integer
         Dim nRet As Short
-        Dim nPort As Short
 
 
         ' The screen goes to the stopped state before DriverEnabled is checked, so this happens
@@ -511,23 +485,17 @@ Public Class Form1
             For i = nCanalInicial To nCanalFinal
                 nRet = vlib.HangUp(i)
                 If nRet <> 0 Then
-                    nPort = CShort(i)
-                    MostraStatus(nPort, "Erro ao desligar a porta.nRet " & nRet)
-                    i = nPort
+                    MostraStatus(i, "Erro ao desligar a porta.nRet " & nRet)
                 End If
 
                 nRet = vlib.DisableCallProgress(i)
                 If nRet <> 0 Then
-                    nPort = CShort(i)
-                    MostraStatus(nPort, "Erro ao desabilitar CallProgress.nRet " & nRet)
-                    i = nPort
+                    MostraStatus(i, "Erro ao desabilitar CallProgress.nRet " & nRet)
                 End If
 
                 nRet = vlib.DestroyCallProgress(i)
                 If nRet <> 0 Then
-                    nPort = CShort(i)
-                    MostraStatus(nPort, "Erro ao destruir CallProgress.nRet " & nRet)
-                    i = nPort
+                    MostraStatus(i, "Erro ao destruir CallProgress.nRet " & nRet)
                 End If
             Next
 
@@ -535,8 +503,7 @@ Public Class Form1
             If nRet <> 0 Then
                 MessageBox.Show("Não foi possível finalizar a placa.nRet " & nRet)
             Else
-                nPort = 0
-                MostraStatus(nPort, "Placa finalizada com sucesso!")
+                MostraStatus(0, "Placa finalizada com sucesso!")
             End If
         End If
 
@@ -545,19 +512,15 @@ Public Class Form1
     'Botão que mostra a versão da DLL
     Private Sub btnMostraVersao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMostraVersao.Click
         Dim i As Integer
-        Dim nPort As Short
 
         If vlib.DriverEnabled Then
             For i = 1 To vlib.GetCardsCount()
-                nPort = CShort(i)
                 ' The version is shown in hexadecimal with an "H" suffix. For example, 0x1A2
                 ' prints as "1A2H".
-                MostraStatus(nPort, "Placa " & i & " Versão Firmware: " & Hex(vlib.GetVersion(CShort(i))) & "H")
-                i = nPort
+                MostraStatus(i, "Placa " & i & " Versão Firmware: " & Hex(vlib.GetVersion(CShort(i))) & "H")
             Next
         Else
-            nPort = 0
-            MostraStatus(nPort, "Para saber a versão é necessário inicializar o Driver. ")
+            MostraStatus(0, "Para saber a versão é necessário inicializar o Driver. ")
         End If
 
     End Sub
@@ -566,20 +529,15 @@ Public Class Form1
     Private Sub rbONDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbONDetPulso.CheckedChanged
         Dim i As Integer
         Dim nRet As Short
-        Dim nTemp As Short
 
         For i = nCanalInicial To nCanalFinal
             ' The control limits this to -42..12, with a default of 5. The text is read once per
             ' port, so all ports get the same value.
             nRet = vlib.EnablePulseDetection(i, CInt(txtSensibilidadePulso.Text))
             If nRet Then
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Erro ao habilitar detecção de pulso")
-                i = nTemp
+                MostraStatus(i, "Erro ao habilitar detecção de pulso")
             Else
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Detecção de pulso habilitada com sucesso!")
-                i = nTemp
+                MostraStatus(i, "Detecção de pulso habilitada com sucesso!")
             End If
         Next
 
@@ -589,18 +547,13 @@ Public Class Form1
     Private Sub rbOFFDetPulso_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbOFFDetPulso.CheckedChanged
         Dim i As Integer
         Dim nRet As Short
-        Dim nTemp As Short
 
         For i = nCanalInicial To nCanalFinal
             nRet = vlib.DisablePulseDetection(i)
             If nRet Then
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Erro ao desabilitar detecção de pulso")
-                i = nTemp
+                MostraStatus(i, "Erro ao desabilitar detecção de pulso")
             Else
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Detecção de pulso desabilitada com sucesso!")
-                i = nTemp
+                MostraStatus(i, "Detecção de pulso desabilitada com sucesso!")
             End If
         Next
     End Sub
@@ -907,7 +860,6 @@ Public Class Form1
     Private Sub txtSensibilidadePulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensibilidadePulso.ValueChanged
         Dim i As Integer
         Dim nRet As Short
-        Dim nPort As Short
 
         ' O designer ajusta o Value enquanto a tela ainda está sendo criada
         If Not IsHandleCreated Then Exit Sub
@@ -917,18 +869,13 @@ Public Class Form1
                 ' Value, não Text: no ValueChanged o Text ainda traz o valor anterior
                 nRet = vlib.EnablePulseDetection(i, txtSensibilidadePulso.Value)
                 If nRet <> 0 Then
-                    nPort = CShort(i)
-                    MostraStatus(nPort, "Erro ao modificar a frequência de supervisão.nRet " & nRet)
-                    i = nPort
+                    MostraStatus(i, "Erro ao modificar a frequência de supervisão.nRet " & nRet)
                 Else
-                    nPort = CShort(i)
-                    MostraStatus(nPort, "Frequência de supervisão alterada.")
-                    i = nPort
+                    MostraStatus(i, "Frequência de supervisão alterada.")
                 End If
             Next
         Else
-            nPort = 0
-            MostraStatus(nPort, "ATENÇÃO: O Driver Não Está Inicializado")
+            MostraStatus(0, "ATENÇÃO: O Driver Não Está Inicializado")
         End If
 
 
@@ -950,7 +897,6 @@ Public Class Form1
 
         Dim nRet As Short
         Dim strProductVersion As String = " "
-        Dim nPort As Short
         Dim pAddr As IntPtr
 
         ' One buffer serves both GetLibVersion calls. The second call overwrites the first string,
@@ -959,12 +905,10 @@ Public Class Form1
 
         nRet = vlib.GetLibVersion(pAddr, 0)
         strProductVersion = Runtime.InteropServices.Marshal.PtrToStringAnsi(pAddr)
-        nPort = 0
-        MostraStatus(nPort, "(OnFormLoad) - Versao Lib DLL:" & strProductVersion)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib DLL:" & strProductVersion)
         nRet = vlib.GetLibVersion(pAddr, 1)
         strProductVersion = Runtime.InteropServices.Marshal.PtrToStringAnsi(pAddr)
-        nPort = 0
-        MostraStatus(nPort, "(OnFormLoad) - Versao Lib OCX:" & strProductVersion)
+        MostraStatus(0, "(OnFormLoad) - Versao Lib OCX:" & strProductVersion)
 
         Runtime.InteropServices.Marshal.FreeHGlobal(pAddr)
 
@@ -1047,7 +991,6 @@ Public Class Form1
     Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
         Dim i As Integer
         Dim nRet As Short
-        Dim nTemp As Short
 
         ' O designer ajusta o Value enquanto a tela ainda está sendo criada
         If Not IsHandleCreated Then Exit Sub
@@ -1056,13 +999,9 @@ Public Class Form1
         For i = nCanalInicial To nCanalFinal
             nRet = vlib.SetSilenceThreshold(i, CInt(txtLimiarSilencio.Value))
             If nRet Then
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
-                i = nTemp
+                MostraStatus(i, "Erro ao setar limiar para detecção de atendimento.nRet " & nRet)
             Else
-                nTemp = CShort(i)
-                MostraStatus(nTemp, "Limiar para detecção de atendimento alterada.")
-                i = nTemp
+                MostraStatus(i, "Limiar para detecção de atendimento alterada.")
             End If
         Next
     End Sub
@@ -1070,7 +1009,6 @@ Public Class Form1
     'Botão que altera o ganho de gravação
     Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
         Dim nRet As Short
-        Dim nPort As Short
 
         ' O designer ajusta o Value enquanto a tela ainda está sendo criada
         If Not IsHandleCreated Then Exit Sub
@@ -1084,8 +1022,7 @@ Public Class Form1
             MostraStatus(nPortaEmUso, "Ganho de Gravação alterado.")
 
         Else
-            nPort = 0
-            MostraStatus(nPort, "ATENÇÃO: O Driver Não Está Inicializado")
+            MostraStatus(0, "ATENÇÃO: O Driver Não Está Inicializado")
         End If
 
     End Sub
