@@ -60,7 +60,7 @@ Partial Class Form1
         Me.txtBinaDTMF = New System.Windows.Forms.TextBox
         Me.Label6 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
-        Me.gbpDeteccaoPulso = New System.Windows.Forms.GroupBox
+        Me.gpbDeteccaoPulso = New System.Windows.Forms.GroupBox
         Me.txtSensibilidadePulso = New System.Windows.Forms.NumericUpDown
         Me.gpbConfigurar = New System.Windows.Forms.GroupBox
         Me.Label3 = New System.Windows.Forms.Label
@@ -106,7 +106,7 @@ Partial Class Form1
         CType(Me.txtTwist2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtTwist1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtLimiarSilencio, System.ComponentModel.ISupportInitialize).BeginInit()
-        Me.gbpDeteccaoPulso.SuspendLayout()
+        Me.gpbDeteccaoPulso.SuspendLayout()
         CType(Me.txtSensibilidadePulso, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gpbConfigurar.SuspendLayout()
         CType(Me.txtCanal, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -468,18 +468,18 @@ Partial Class Form1
         Me.Label4.TabIndex = 2
         Me.Label4.Text = "Tempo de Flash Mínimo:"
         '
-        'gbpDeteccaoPulso
+        'gpbDeteccaoPulso
         '
-        Me.gbpDeteccaoPulso.Controls.Add(Me.txtSensibilidadePulso)
-        Me.gbpDeteccaoPulso.Controls.Add(Me.Label6)
-        Me.gbpDeteccaoPulso.Controls.Add(Me.rbOFFDetPulso)
-        Me.gbpDeteccaoPulso.Controls.Add(Me.rbONDetPulso)
-        Me.gbpDeteccaoPulso.Location = New System.Drawing.Point(230, 77)
-        Me.gbpDeteccaoPulso.Name = "gbpDeteccaoPulso"
-        Me.gbpDeteccaoPulso.Size = New System.Drawing.Size(146, 134)
-        Me.gbpDeteccaoPulso.TabIndex = 7
-        Me.gbpDeteccaoPulso.TabStop = False
-        Me.gbpDeteccaoPulso.Text = "[ Detecção de Pulso ]"
+        Me.gpbDeteccaoPulso.Controls.Add(Me.txtSensibilidadePulso)
+        Me.gpbDeteccaoPulso.Controls.Add(Me.Label6)
+        Me.gpbDeteccaoPulso.Controls.Add(Me.rbOFFDetPulso)
+        Me.gpbDeteccaoPulso.Controls.Add(Me.rbONDetPulso)
+        Me.gpbDeteccaoPulso.Location = New System.Drawing.Point(230, 77)
+        Me.gpbDeteccaoPulso.Name = "gpbDeteccaoPulso"
+        Me.gpbDeteccaoPulso.Size = New System.Drawing.Size(146, 134)
+        Me.gpbDeteccaoPulso.TabIndex = 7
+        Me.gpbDeteccaoPulso.TabStop = False
+        Me.gpbDeteccaoPulso.Text = "[ Detecção de Pulso ]"
         '
         'txtSensibilidadePulso
         '
@@ -739,7 +739,7 @@ Partial Class Form1
         'gpbComandosGerais
         '
         Me.gpbComandosGerais.Controls.Add(Me.gpbDiscagem)
-        Me.gpbComandosGerais.Controls.Add(Me.gbpDeteccaoPulso)
+        Me.gpbComandosGerais.Controls.Add(Me.gpbDeteccaoPulso)
         Me.gpbComandosGerais.Controls.Add(Me.gpbConfigurar)
         Me.gpbComandosGerais.Controls.Add(Me.chkHabilitaFSK)
         Me.gpbComandosGerais.Controls.Add(Me.btnGetDigits)
@@ -907,8 +907,8 @@ Partial Class Form1
         CType(Me.txtTwist2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtTwist1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtLimiarSilencio, System.ComponentModel.ISupportInitialize).EndInit()
-        Me.gbpDeteccaoPulso.ResumeLayout(False)
-        Me.gbpDeteccaoPulso.PerformLayout()
+        Me.gpbDeteccaoPulso.ResumeLayout(False)
+        Me.gpbDeteccaoPulso.PerformLayout()
         CType(Me.txtSensibilidadePulso, System.ComponentModel.ISupportInitialize).EndInit()
         Me.gpbConfigurar.ResumeLayout(False)
         Me.gpbConfigurar.PerformLayout()
@@ -967,7 +967,7 @@ Partial Class Form1
     Friend WithEvents txtBinaDTMF As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents gbpDeteccaoPulso As System.Windows.Forms.GroupBox
+    Friend WithEvents gpbDeteccaoPulso As System.Windows.Forms.GroupBox
     Friend WithEvents txtSensibilidadePulso As System.Windows.Forms.NumericUpDown
     Friend WithEvents gpbConfigurar As System.Windows.Forms.GroupBox
     Friend WithEvents Label3 As System.Windows.Forms.Label

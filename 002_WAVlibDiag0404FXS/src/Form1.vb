@@ -270,7 +270,7 @@ Public Class Form1
     End Sub
 
     'Botão que atribui o dispositivo a ser utilizado
-    Private Sub NumericUpDown1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
+    Private Sub txtCanal_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtCanal.ValueChanged
 
         ' Value, não Text: no ValueChanged o Text ainda traz o valor anterior
         nPortaEmUso = CShort(txtCanal.Value)
@@ -325,7 +325,7 @@ Public Class Form1
         Dim nInterfaceStatus As Integer
         Dim nRet As Short
         Dim pAddr As IntPtr
-        Dim TestString As String = ""
+        Dim strInfoPlaca As String = ""
         Dim nNumberOfPorts As Integer
 
         ' This 300-byte unmanaged buffer is reused for each GetCardInfo call. PtrToStringAnsi
@@ -435,8 +435,8 @@ Public Class Form1
             For n = 1 To vlib.GetCardsCount()
                 'Esta função retorna várias informações da Placa do tipo string
                 vlib.GetCardInfo(n, pAddr)
-                TestString = Runtime.InteropServices.Marshal.PtrToStringAnsi(pAddr)
-                MostraStatus(n, "Info:" & TestString)
+                strInfoPlaca = Runtime.InteropServices.Marshal.PtrToStringAnsi(pAddr)
+                MostraStatus(n, "Info:" & strInfoPlaca)
             Next
 
 
@@ -708,13 +708,13 @@ Public Class Form1
 
     'Evento que retorna o CallerID recebido
     Private Sub vlib_OnCallerID(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnCallerIDEvent) Handles vlib.OnCallerID
-        Dim strOnCallerID As String
+        Dim strNome As String
 
         ' The caller's name is read separately from the port. Only the number comes in the event
         ' arguments.
-        strOnCallerID = vlib.GetNameID(e.port)
+        strNome = vlib.GetNameID(e.port)
 
-        MostraStatus(e.port, "(OnCallerID) -> CallerID: " & e.number & " - Nome:" & strOnCallerID)
+        MostraStatus(e.port, "(OnCallerID) -> CallerID: " & e.number & " - Nome:" & strNome)
 
     End Sub
 
@@ -857,7 +857,7 @@ Public Class Form1
     End Sub
 
     'Botão que modifica a frequência de supervisão de linha
-    Private Sub txtSensibilidadePulso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensibilidadePulso.ValueChanged
+    Private Sub txtSensibilidadePulso_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtSensibilidadePulso.ValueChanged
         Dim i As Integer
         Dim nRet As Short
 
@@ -988,7 +988,7 @@ Public Class Form1
     End Sub
 
     'Botão que altera o limiar para detecção de silêncio
-    Private Sub txtLimiarSilencio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
+    Private Sub txtLimiarSilencio_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLimiarSilencio.ValueChanged
         Dim i As Integer
         Dim nRet As Short
 
@@ -1007,7 +1007,7 @@ Public Class Form1
     End Sub
 
     'Botão que altera o ganho de gravação
-    Private Sub txtGanhoGravacao_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
+    Private Sub txtGanhoGravacao_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtGanhoGravacao.ValueChanged
         Dim nRet As Short
 
         ' O designer ajusta o Value enquanto a tela ainda está sendo criada
