@@ -26,13 +26,13 @@ Public Class Form1
     ''' </summary>
     Public Sub InicializaContadoresAlarmes()
 
-        Dim i, j, nNumCard, nNumPorts As Integer
+        Dim i, j, nNumCard, nNumSpans As Integer
         nNumCard = vlib.GetCardsCount
         For i = 1 To nNumCard
             ' Integer division gives the span count. A 60-port card gives 2 spans and a 30-port
             ' card gives 1.
-            nNumPorts = vlib.GetCardPortsCount(i) \ 30
-            For j = 1 To nNumPorts
+            nNumSpans = vlib.GetCardPortsCount(i) \ 30
+            For j = 1 To nNumSpans
                 ' Every alarm starts as raised, so the indicators show red until the board reports
                 ' a cleared state. RSLIP alone starts cleared.
                 rcStructAlarm(i, j).ALARM_RAIS_state = 1
@@ -152,7 +152,6 @@ Public Class Form1
         Dim nRetorno As Int16
         Dim nCanal As Int16
         Dim nCard As Int16
-        Dim nRetInicializacao As Int32
         Dim sModeloDaPlaca As String
         ' One 300-byte buffer is reused for every card. PtrToStringAnsi reads it as an ANSI string
         ' up to the first zero byte.
@@ -267,10 +266,7 @@ Public Class Form1
 
             For nCanal = 1 To nQtdePortas
                 If vlib.GetPortInterface(nCanal) = 1 Then
-                    ' MaxCard resolves to the MAXCARD constant, because names are not
-                    ' case-sensitive. It is 10, the same option code the apply handler sends for
-                    ' Group II.
-                    vlib.ConfigE1Thread(nCanal, MaxCard, 1)                            'configura Group II
+                    vlib.ConfigE1Thread(nCanal, 10, 1)                                 'configura Group II
                     vlib.SetPortID(nCanal, "1155550100")
                     vlib.ConfigE1Thread(nCanal, 7, 4)                                  'configura Digits 
                     vlib.ConfigE1Thread(nCanal, 9, 1)                                  'configura Group B
@@ -671,7 +667,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub txtGrupoII_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGroup2.KeyPress
+    Private Sub txtGroup2_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtGroup2.KeyPress
         Dim nKeyNum As Int16 = Asc(e.KeyChar)
         nKeyNum = SoNumeros(nKeyNum)
         If nKeyNum = 0 Then
@@ -693,7 +689,6 @@ Public Class Form1
     ''' </summary>
     Private Sub btnGravar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGravar.Click
         Dim nPort, nRetorno As Int16
-        Dim nAnteriorbtnIsEnabled As Int32
         Dim sformatoDoArquivo As String
         sformatoDoArquivo = ""
         'Verifica qual o canal que deseja gravar
@@ -704,7 +699,7 @@ Public Class Form1
                 If cbFormatoDeAudio.Text <> "" Then
 
                     'Obtém a porta correta a ser reproduzida
-                    nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+                    nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
 
                     ' A port number of 0 means the card and channel pair has no port, and nothing
                     ' is done.
@@ -848,7 +843,7 @@ Public Class Form1
         'verifica se foi escolhido o canal que deseja parar a gravação
         If txtCanal.Text <> "" Then
             'obtém a porta correta a ser reproduzida
-            nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+            nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
             If nPort <> 0 Then
                 ' When the port is not recording, nothing is logged and the input buffer is left
                 ' as it is.
@@ -885,7 +880,7 @@ Public Class Form1
         'verifica se a porta que deve ser atendida foi configurada
         If txtCanal.Text <> "" Then
             'verifica qual a porta correta (absoluta) a ser atendida para evitar erro na chamada da função da voicerlib 
-            nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+            nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
 
             ' PickUp is sent only to a port that exists. A result of 0 means success.
             If nPorta <> 0 Then
@@ -915,7 +910,7 @@ Public Class Form1
         'verifica se a porta que deve ser desligada foi configurada
         If txtCanal.Text <> "" Then
             'verifica qual a porta correta (absoluta) a ser desligada para evitar erro na chamada da função da voicerlib 
-            nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+            nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
 
             ' Same port rule as Atender: 0 means no such port, and nothing is done.
             If nPorta <> 0 Then
@@ -947,7 +942,7 @@ Public Class Form1
             'verifica se o numero a ser discado foi inserido
             If txtNumero.Text <> "" Then
                 'verifica qual a porta correta (absoluta) a ser desligada para evitar erro na chamada da função da voicerlib 
-                nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+                nPorta = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
                 'verifica se a porta existe
                 If nPorta <> 0 Then
                     'Disca para o número desejado
@@ -1014,7 +1009,6 @@ Public Class Form1
 
     Private Sub btnReproduzir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReproduzir.Click
         Dim nPort, nRetorno As Int16
-        Dim nAnteriorbtnIsEnabled As Int32
 
         'verifica se foi escolhido o canal que irá reproduzir o arquivo
         If txtCanal.Text <> "" Then
@@ -1025,7 +1019,7 @@ Public Class Form1
                 If cbFormatoDeAudio.Text <> "" Then
 
                     'obtém a porta correta a ser reproduzida
-                    nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+                    nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
 
                     If nPort <> 0 Then
 
@@ -1127,7 +1121,7 @@ Public Class Form1
         If txtCanal.Text <> "" Then
 
             'obtém a porta correta a ser reproduzida
-            nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1))
+            nPort = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1))
 
             ' Stopping is only tried while IsPlaying reports playback, so an idle port logs
             ' nothing.
@@ -1168,22 +1162,22 @@ Public Class Form1
         ' The absolute port is recomputed from the channel box each time an event arrives. Only
         ' events for the channel shown now are logged, even if the operation was started on
         ' another one, and none while the box is empty. Channels are 1-based per span, and each
-        ' later span adds MAXSPAM * 15 = 30.
-        ' For example, channel 5 on span 2 becomes 5 + 2 * 15 * 1 = 35 before
+        ' later span adds 30.
+        ' For example, channel 5 on span 2 becomes 5 + 30 * 1 = 35 before
         ' GetAbsolutePortNumber turns it into a port.
-        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Finalizou a reprodução do arquivo")
         End If
     End Sub
 
     Private Sub vlib_OnRecording(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRecordingEvent) Handles vlib.OnRecording
-        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Gravando...")
         End If
     End Sub
 
     Private Sub vlib_OnRingDetected(ByVal sender As System.Object, ByVal e As AxvoicerlibLib._DvoicerlibEvents_OnRingDetectedEvent) Handles vlib.OnRingDetected
-        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + MAXSPAM * 15 * (nSpanCorrente - 1)) Then
+        If txtCanal.Text <> "" AndAlso e.port = vlib.GetAbsolutePortNumber(nPlacaCorrente, CShort(txtCanal.Text) + 30 * (nSpanCorrente - 1)) Then
             MostraStatus(e.port, 0, "Ring...")
         End If
     End Sub
@@ -1192,7 +1186,7 @@ Public Class Form1
     ''' Runs once per apply, because the timer disables itself at the end.
     ''' Success is reported only when the apply left no error on the label.
     ''' </summary>
-    Private Sub TrmLabel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
+    Private Sub TmrLabel_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TmrLabel.Tick
         Dim i As Int16
         ' Alarm status is requested for every card after the new settings, with counters already
         ' reset by InicializaContadoresAlarmes.
