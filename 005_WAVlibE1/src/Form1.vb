@@ -338,23 +338,23 @@ Public Class Form1
     ''' </summary>
     Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         Dim i As Integer
-        Dim n As Integer
+        Dim nRet As Integer
 
         'chama os destruidores de threads
         For i = 1 To nQtdePortas
             If vlib.GetPortInterface(i) = 1 Then
-                n = vlib.DestroyE1Thread(i)
+                nRet = vlib.DestroyE1Thread(i)
 
-                If (n) <> 0 Then
-                    MostraStatus(i, n, "Erro ao destruir thread E1")
+                If nRet <> 0 Then
+                    MostraStatus(i, nRet, "Erro ao destruir thread E1")
                 End If
             End If
         Next
 
         'Finaliza a VoicerLib
         If vlib.DriverEnabled Then
-            n = vlib.ShutdownVoicerLib()
-            MostraStatus(0, n, "Finalizacao da VoicerLib")
+            nRet = vlib.ShutdownVoicerLib()
+            MostraStatus(0, nRet, "Finalizacao da VoicerLib")
         End If
 
     End Sub

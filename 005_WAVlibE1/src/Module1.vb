@@ -1,4 +1,4 @@
-Imports System.io
+Imports System.IO
 Imports System.Runtime.InteropServices
 
 Module Module1
@@ -100,9 +100,7 @@ Module Module1
 
     Public Sub MostraSinalizacao(ByRef nPorta As Short, ByVal sMess As String)
 
-        Dim sMessAux, sAux As String
-
-        sAux = " "
+        Dim sMessAux As String
 
         If nPorta > 0 Then
             sMessAux = "<" & TimeOfDay & "> - " & "(Porta " & nPorta & ") - " & sMess
