@@ -974,7 +974,7 @@ Public Class Form1
     ''' <summary>
     ''' SelectedIndex is 0-based and spans are 1-based, so the first entry means span 1.
     ''' </summary>
-    Private Sub cbSpan_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
+    Private Sub cbSpan_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
 
         'Atualiza o número de SPAM
         nSpanCorrente = cbSpan.SelectedIndex + 1
@@ -988,7 +988,7 @@ Public Class Form1
     ''' AtualizaAlarme runs before AtualizaSpans, so this first repaint uses the previous span. The
     ''' span reset inside AtualizaSpans repaints again for span 1.
     ''' </summary>
-    Private Sub cbPlaca_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
+    Private Sub cbPlaca_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
 
         'Atualiza o número da placa
         nPlacaCorrente = cbPlaca.SelectedIndex + 1

@@ -81,8 +81,8 @@ Public Class Form1
             cbSpan.Items.Add("2")
         End If
 
-        ' nSpanCorrente follows cbSpan only through cbSpan_TextChanged, where index 0 means span
-        ' 1.
+        ' nSpanCorrente follows cbSpan only through cbSpan_SelectedIndexChanged, where index 0
+        ' means span 1.
         cbSpan.SelectedIndex = 0
     End Sub
 
@@ -221,8 +221,8 @@ Public Class Form1
                 nModeloPlaca = vlib.GetCardType(i)
 
                 ' The item index must stay equal to card number minus one, because
-                ' cbPlaca_TextChanged sets nPlacaCorrente = SelectedIndex + 1. For that reason an
-                ' unknown card type still adds an item, an empty one, instead of being skipped.
+                ' cbPlaca_SelectedIndexChanged sets nPlacaCorrente = SelectedIndex + 1. For that reason
+                ' an unknown card type still adds an item, an empty one, instead of being skipped.
                 Select Case nModeloPlaca
                     Case 17984
                         sModelo = "(" & i & ")" + "VB6060PCI"
@@ -937,7 +937,7 @@ Public Class Form1
         End If
     End Sub
 
-    Private Sub cbSpan_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
+    Private Sub cbSpan_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbSpan.SelectedIndexChanged
         nSpanCorrente = cbSpan.SelectedIndex + 1
 
         AtualizaAlarme()
@@ -947,7 +947,7 @@ Public Class Form1
     ''' AtualizaAlarme runs before AtualizaSpans. It therefore reads the alarm state using the span
     ''' number left over from the previous card.
     ''' </summary>
-    Private Sub cbPlaca_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
+    Private Sub cbPlaca_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbPlaca.SelectedIndexChanged
         nPlacaCorrente = cbPlaca.SelectedIndex + 1
 
         'Atualiza as informacoes de alarmes
